@@ -1,0 +1,64 @@
+Partial Class RALNONO_Writer
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Bis_Std As System.Windows.Forms.ComboBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
+    Friend WithEvents Mietername As System.Windows.Forms.ListBox
+    Friend WithEvents Mietende As System.Windows.Forms.ListBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Mieter_Name As System.Windows.Forms.Label
+    Friend WithEvents MeldungenVon_uP As System.Windows.Forms.RichTextBox
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents Timer3 As System.Windows.Forms.Timer
+    Friend WithEvents Timer4 As System.Windows.Forms.Timer
+    Friend WithEvents Timer5 As System.Windows.Forms.Timer
+    Friend WithEvents Timer6 As System.Windows.Forms.Timer
+    Friend WithEvents Timer7 As System.Windows.Forms.Timer
+    Friend WithEvents Timer8 As System.Windows.Forms.Timer
+    Friend WithEvents Timer9 As System.Windows.Forms.Timer
+    Friend WithEvents Timer10 As System.Windows.Forms.Timer
+    Friend WithEvents uP_Antworten As System.Windows.Forms.TextBox
+    Friend WithEvents Timer11 As System.Windows.Forms.Timer
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents SerialPort1 As System.IO.Ports.SerialPort
+    Friend WithEvents Timer12 As System.Windows.Forms.Timer
+    Friend WithEvents Achtung As System.Windows.Forms.GroupBox
+    Friend WithEvents AchtungText As System.Windows.Forms.RichTextBox
+    Friend WithEvents Fehler As System.Windows.Forms.GroupBox
+    Friend WithEvents Fehlertext As System.Windows.Forms.RichTextBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Timer1IstBereitsAktiv As System.Windows.Forms.Label
+    Friend WithEvents uP_Read As System.Windows.Forms.RichTextBox
+    Friend WithEvents KarteMitBefehlZumReichweitentestDesRFIDLesersBeschreibenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer13 As System.Windows.Forms.Timer
+    Friend WithEvents Funktion As System.Windows.Forms.Label
+    Friend WithEvents Timer14 As System.Windows.Forms.Timer
+    Friend WithEvents Timer15 As System.Windows.Forms.Timer
+    Friend WithEvents Bis_Min As System.Windows.Forms.ComboBox
+    Friend WithEvents Abbruch As System.Windows.Forms.Button
+    Friend WithEvents Timer16 As System.Windows.Forms.Timer
+    Friend WithEvents KeinAchtungZeigen As System.Windows.Forms.Label
+    Friend WithEvents KarteMitBefehlZurDatenübertragungAufEinHandyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer17 As System.Windows.Forms.Timer
+    Friend WithEvents Timer18 As System.Windows.Forms.Timer
+    Friend WithEvents FabNr As System.Windows.Forms.ListBox
+    Friend WithEvents AufzugNummer As System.Windows.Forms.ListBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents FabListe As System.Windows.Forms.ListBox
+    Friend WithEvents AufzListe As System.Windows.Forms.ListBox
+    Friend WithEvents BaustellenListe As System.Windows.Forms.ListBox
+    Friend WithEvents Aufruf As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents RALNONO_Mieter As System.Windows.Forms.Label
+    Friend WithEvents AchtungOK As System.Windows.Forms.Button
+    Friend WithEvents Miet_Ende As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Leerkarte As System.Windows.Forms.Label
+    Friend WithEvents WartungAlleAufzuege As System.Windows.Forms.CheckBox
+    Friend WithEvents NurRENVATORWartungspersonal As System.Windows.Forms.Label
+    Friend WithEvents USBVerbindungEinrichtenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SpracheLanguageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+
+End Class
