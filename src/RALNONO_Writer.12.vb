@@ -11,12 +11,23 @@ Partial Public Class RALNONO_Writer
     Delegate Sub TextBoxCallback(ByVal [text] As String)
 
 #Region "Kartenbefehle: Schreiben und Lesen"
-    Private Sub KarteMitBefehlZurAußerbetriebsetzungEinesAufzugsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles KarteMitBefehlZurAußerbetriebsetzungEinesAufzugsToolStripMenuItem.Click
+    Private Sub KarteMitBefehlZurAußerbetriebsetzungEinesAufzugsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles KarteMitBefehlZurAußerbetriebsetzungEinesAufzugsToolStripMenuItem.Click, KarteMitBefehlZurDatenübertragungAufEinHandyToolStripMenuItem.Click, KarteMitBefehlZumReichweitentestDesRFIDLesersBeschreibenToolStripMenuItem.Click
         ' "1" marks out of service, and the in-service handler sets "2". Apart from this value and
         ' the command string, the two handlers run the same steps, so they only stay consistent if
-        ' they are edited together.
+        ' they are edited together. The transfer to a mobile (Funktion "3") and the reader
+        ' configuration (SetOOSorISFrg "0") chips run through here with their own command.
+        Dim Fkt As String = "2"
+        Dim bef As String = "OOS______" ' OutOfOrdersetzen
         SetOOSorISFrg.Text = "1"
-        Funktion.Text = "2"
+        If sender Is KarteMitBefehlZurDatenübertragungAufEinHandyToolStripMenuItem Then
+            Fkt = "3"
+            bef = "FTP2Handy"
+            SetOOSorISFrg.Text = "0"
+        ElseIf sender Is KarteMitBefehlZumReichweitentestDesRFIDLesersBeschreibenToolStripMenuItem Then
+            bef = "Betriebs_"
+            SetOOSorISFrg.Text = "0"
+        End If
+        Funktion.Text = Fkt
         VerlorenBox.Visible = False
         Label44.Visible = False        ' Label Modus einstellen
         Label25.Visible = False
@@ -50,7 +61,7 @@ Partial Public Class RALNONO_Writer
 
         AusleseBefehl.Visible = False
 
-        Funktion.Text = "2"
+        Funktion.Text = Fkt
         Abbruch.Visible = True
         einsAbbruch.Visible = True
         einsAbbruch2.Visible = True
@@ -115,7 +126,7 @@ Partial Public Class RALNONO_Writer
         If Sprache.Text = "E" Then
             einsAbbruch.Text = "Abort at 0"
         End If
-        Funktion.Text = "2"
+        Funktion.Text = Fkt
         ' This repaints the changed controls before the file read and port work that follow, which
         ' run on the UI thread.
         Refresh()
@@ -161,9 +172,8 @@ Partial Public Class RALNONO_Writer
             zwei.Visible = True
             VonESP32gesendet.Visible = True
             Refresh()
-            ' The command is nine characters long, padded with underscores: "OOS" plus six "_"
+            ' Each command is nine characters long, padded with underscores: "OOS" plus six "_"
             ' gives 9. This is the same length as "ISFrg____" (5 + 4).
-            Dim bef As String = "OOS______" ' OutOfOrdersetzen
             Call Send(bef)
             ' The timer starts only after the command has been sent. At 100 ms it ticks ten times
             ' a second.

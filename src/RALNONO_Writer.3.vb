@@ -120,4 +120,26 @@ Partial Public Class RALNONO_Writer
         Label33.Text = "End of rent :"
     End Sub
 
+    Private Sub VersionToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VersionToolStripMenuItem.Click
+        Dim Version As String = GetType(RALNONO_Writer).Assembly.GetName().Version.ToString()
+        If Sprache.Text = "E" Then
+            MessageBox.Show("Program version: " & Version, "Version", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Else
+            MessageBox.Show("Programmversion: " & Version, "Version", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Wartung / Debug shows the communication panel with the COM port, what the writer sent and
+    ''' the licence lines; Debug Ende hides it again.
+    ''' </summary>
+    Private Sub DebugToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DebugToolStripMenuItem.Click
+        Hilfsvar.Visible = True
+        Hilfsvar.BringToFront()
+    End Sub
+
+    Private Sub DebugEndeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DebugEndeToolStripMenuItem.Click
+        Hilfsvar.Visible = False
+    End Sub
+
 End Class

@@ -12,9 +12,11 @@ Partial Public Class RALNONO_Writer
 
     ''' <summary>
     ''' Resets the write screen to its first step: hide all later inputs, clear the entries, read
-    ''' the port and company files, check the port, then send the read-and-write command.
+    ''' the port and company files, check the port, then send the read-and-write command. Karte lesen
+    ''' takes the same steps in read mode and sends the read command.
     ''' </summary>
-    Private Sub KarteBeschreibenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles KarteBeschreibenToolStripMenuItem.Click
+    Private Sub KarteBeschreibenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles KarteBeschreibenToolStripMenuItem.Click, KarteLesenToolStripMenuItem.Click
+        Dim Lesen As Boolean = sender Is KarteLesenToolStripMenuItem
 
         VerlorenBox.Visible = False
         Label44.Visible = False
@@ -36,6 +38,7 @@ Partial Public Class RALNONO_Writer
         Dim ResultOfCheckPoint50 As Integer = -10     ' initialize the checkpoint
         If Sprache.Text = "E" Then
             TitelEnglish.Text = "Write Chip         "
+            If Lesen Then TitelEnglish.Text = "Read Chip         "
             TitelEnglish.Top = 0
             TitelEnglish.Visible = True
         End If
@@ -48,6 +51,14 @@ Partial Public Class RALNONO_Writer
         If Sprache.Text = "E" Then
             KarteSchreiben.Text = "Write Chip"
             sechs.Text = "Do you want to write a next Chip?"
+        End If
+        If Lesen Then
+            KarteSchreiben.Text = "Karte Lesen"
+            sechs.Text = "Soll ein nächster Chip gelesen werden?"
+            If Sprache.Text = "E" Then
+                KarteSchreiben.Text = "Read chip"
+                sechs.Text = "Do you want to read a next Chip?"
+            End If
         End If
 
         AusleseBefehl.Visible = False
@@ -231,12 +242,20 @@ Partial Public Class RALNONO_Writer
         einsOK.Visible = True
         OeffneComPort(USB_ComPort.Text)
 
-        ' The read-and-write command is sent only after the port check returned 10 and the port
-        ' was opened.
-        Send("LeseSchrb")
-        einsAbbruch.Text = "Befehl zum Lesen und Schreiben gesendet"
-        If Sprache.Text = "E" Then
-            einsAbbruch.Text = "Read and write command sent"
+        ' The read or read-and-write command is sent only after the port check returned 10 and the
+        ' port was opened.
+        If Lesen Then
+            Send("Lesen____")
+            einsAbbruch.Text = "Befehl zum Lesen gesendet"
+            If Sprache.Text = "E" Then
+                einsAbbruch.Text = "Read command sent"
+            End If
+        Else
+            Send("LeseSchrb")
+            einsAbbruch.Text = "Befehl zum Lesen und Schreiben gesendet"
+            If Sprache.Text = "E" Then
+                einsAbbruch.Text = "Read and write command sent"
+            End If
         End If
 
         VonESP32gesendet.Text = ""

@@ -665,6 +665,16 @@ Partial Public Class RALNONO_Writer
         End If
     End Sub
     ''' <summary>
+    ''' Started by Timer1 once a function chip is written. When the chip is taken away it ends the run
+    ''' as Timer13 does for a chip that is not a user-data chip, and stops itself.
+    ''' </summary>
+    Private Sub Timer14_Tick(sender As Object, e As EventArgs) Handles Timer14.Tick
+        If uP_Antworten.Text.Contains("KarteEntfernt") = True Then
+            Timer13_Tick(sender, e)
+            Timer14.Stop()
+        End If
+    End Sub
+    ''' <summary>
     ''' Starts a new run: hides every input control, clears the fields, finds the reader port and
     ''' sends the start command.
     ''' </summary>
