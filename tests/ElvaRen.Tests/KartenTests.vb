@@ -37,6 +37,18 @@ Public Class KartenTests
         s.Form.ActiveControl = s.Form.BedienerName
     End Sub
 
+    ''' <summary>A writer's date: seconds since 2000-01-01 00:00.</summary>
+    Private Shared Function Sekunden(d As Date) As String
+        Return CLng((d - New Date(2000, 1, 1)).TotalSeconds).ToString()
+    End Function
+
+    ''' <summary>The long-term chip that LongTermUserDataChipIsWrittenAndListed writes.</summary>
+    Private Shared Function Nutzerchip() As String()
+        Return {"#|04A1B2C3", "0|1**47##11**_____", "1|" & Sekunden(New Date(Now.Year + 1, 6, 30, 23, 0, 0)), "2|Muster Bau______",
+                "3|________________", "4|Max Fahrer______", "5|________________", "6|Baustelle1______", "7|Mieter GmbH_____",
+                "8|4711____________", "9|________________", "10|________________", "11|________________", "12|________________"}
+    End Function
+
     <Fact>
     Public Sub LongTermUserDataChipIsWrittenAndListed()
         Using s As New Sitzung("COM1")
@@ -50,11 +62,7 @@ Public Class KartenTests
             Assert.True(s.Form.KarteBeschreiben.Visible)
             s.Form.KarteBeschreiben.PerformClick()
             s.Warten(Function() s.Form.fuenf.Visible AndAlso Schreiber.Chip().Length = 14, "chip written")
-            Dim Bis As Long = CLng((New Date(Now.Year + 1, 6, 30, 23, 0, 0) - New Date(2000, 1, 1)).TotalSeconds)
-            Assert.Equal({"#|04A1B2C3", "0|1**47##11**_____", "1|" & Bis, "2|Muster Bau______", "3|________________",
-                          "4|Max Fahrer______", "5|________________", "6|Baustelle1______", "7|Mieter GmbH_____",
-                          "8|4711____________", "9|________________", "10|________________", "11|________________",
-                          "12|________________"}, Schreiber.Chip())
+            Assert.Equal(Nutzerchip(), Schreiber.Chip())
             Assert.Equal({"Muster Bau,Max Fahrer,04A1B2C3,Neue Karte"}, File.ReadAllLines("C:\RENVATOR\UID-Karten\UID.csv"))
             Assert.Equal({"Muster Bau"}, File.ReadAllLines("C:\RENVATOR\bin\Firmen.txt"))
 
@@ -85,7 +93,6 @@ Public Class KartenTests
             Assert.True(s.Form.KarteBeschreiben.Visible)
             s.Form.KarteBeschreiben.PerformClick()
             s.Warten(Function() s.Form.fuenf.Visible AndAlso Schreiber.Chip().Length = 14, "chip written")
-            Dim Sekunden = Function(d As Date) CLng((d - New Date(2000, 1, 1)).TotalSeconds).ToString()
             Dim Chip As String() = Schreiber.Chip()
             Assert.Equal("0|2**47##11**_____", Chip(1))
             Assert.Equal("1|" & Sekunden(Ab.AddDays(2).AddHours(17).AddMinutes(30)), Chip(2))
@@ -132,7 +139,7 @@ Public Class KartenTests
             s.Starten()
             s.Lizenz()
             Schreiber.Auflegen("#|0A0A0A0A")
-            DirectCast(GetType(ElvaRen.RALNONO_Writer).GetProperty(menuepunkt, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(s.Form), ToolStripMenuItem).PerformClick()
+            DirectCast(s.Element(menuepunkt), ToolStripMenuItem).PerformClick()
             s.Warten(Function() s.Form.AusleseBefehl.Visible, "function chip confirmed")
             Assert.Equal(meldung, s.Form.AusleseBefehl.Text)
             Assert.Equal("2|" & befehl, Schreiber.Chip()(3))
@@ -149,11 +156,7 @@ Public Class KartenTests
         Using s As New Sitzung("COM1")
             s.Starten()
             s.Lizenz()
-            Dim Bis As Long = CLng((New Date(Now.Year + 1, 6, 30, 23, 0, 0) - New Date(2000, 1, 1)).TotalSeconds)
-            Schreiber.Auflegen("#|04A1B2C3", "0|1**47##11**_____", "1|" & Bis, "2|Muster Bau______", "3|________________",
-                               "4|Max Fahrer______", "5|________________", "6|Baustelle1______", "7|Mieter GmbH_____",
-                               "8|4711____________", "9|________________", "10|________________", "11|________________",
-                               "12|________________")
+            Schreiber.Auflegen(Nutzerchip())
             s.Form.KarteLesenToolStripMenuItem.PerformClick()
             s.Warten(Function() s.Form.fuenf.Visible, "chip read")
             Assert.Equal("Karte Lesen", s.Form.KarteSchreiben.Text)

@@ -44,7 +44,7 @@ Public Class MenueTests
         Using s As New Sitzung("COM1")
             s.Starten()
             s.Form.KonfomitätserklärungSendedatenToolStripMenuItem.PerformClick()
-            Dim Ziel As Object = GetType(ElvaRen.RALNONO_Writer).GetProperty(element, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(s.Form)
+            Dim Ziel As Object = s.Element(element)
             Ziel.PerformClick()
             Assert.StartsWith("Der Acrobat Reader ist offenbar nicht installiert.", s.Meldungen.Single())
         End Using

@@ -82,6 +82,11 @@ Friend Class Sitzung
         Loop
     End Sub
 
+    ''' <summary>A control or menu item of the form, by its field name.</summary>
+    Public Function Element(name As String) As Object
+        Return GetType(ElvaRen.RALNONO_Writer).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Form)
+    End Function
+
     ''' <summary>A key pressed in a control.</summary>
     Public Shared Sub Druecke(steuerelement As Control, taste As Keys)
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(steuerelement, {New KeyEventArgs(taste)})
