@@ -415,6 +415,7 @@ Partial Public Class RALNONO_Writer
                         MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
 
+            KarteBeschreiben.Visible = False
             Exit Sub
 
         End Try
@@ -474,6 +475,7 @@ Partial Public Class RALNONO_Writer
                          MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
 
+            KarteBeschreiben.Visible = False
             Exit Sub
 
         End Try

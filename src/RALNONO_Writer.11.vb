@@ -479,6 +479,7 @@ Partial Public Class RALNONO_Writer
 
         UID_Liste.Items.Clear()
         FahrerListe.Items.Clear()
+        NeuVerloren.Items.Clear()
         ' Every line needs at least four comma fields, or sp(1) to sp(3) throw; an empty line also
         ' throws.
         If System.IO.File.Exists("C:\RENVATOR\UID-Karten\UID.csv") Then

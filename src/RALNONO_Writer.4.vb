@@ -570,6 +570,7 @@ Partial Public Class RALNONO_Writer
         If ComPorts.Length = 0 Then
             MsgBox("No Serialport available!", MsgBoxStyle.Critical)
             Me.Close()
+            Exit Sub
         End If
         Try
 
@@ -595,9 +596,9 @@ Partial Public Class RALNONO_Writer
             FabrikationsNr.Visible = False
             WartungAlleAufzuege.Visible = False
 
-            ' Only exception messages containing the German word "verweigert" get the port-in-use
-            ' text; every other failure shows the not-configured text.
-            If (ex.Message.Contains("verweigert")) Then
+            ' A denied access (German message "verweigert") gets the port-in-use text; every other
+            ' failure shows the not-configured text.
+            If (TypeOf ex Is UnauthorizedAccessException Or ex.Message.Contains("verweigert")) Then
                 If (Sprache.Text = "E") Then
                     MessageBox.Show("Found another USB device connected to the same COM port as the RALNONO writer" & vbCrLf & "Please disconnect this other device and restart the RALNONO-Writer." & vbCrLf & vbCrLf & ex.Message, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Else

@@ -569,8 +569,8 @@ Partial Public Class RALNONO_Writer
                     Exit Function
                 End If
 
-                ' Only the month is tested as a number. The year only has to be non-empty, and a
-                ' non-numeric year throws later when DaysInMonth is called.
+                ' Only the month is tested as a number here. The year only has to be non-empty; a
+                ' non-numeric year is reported where DaysInMonth is called.
                 Try
                     eineZahl = CType(Me.GueltigMonat.Text, Integer)
                 Catch ex As Exception
@@ -644,8 +644,26 @@ Partial Public Class RALNONO_Writer
 
             ' The same last-day rule applies to the chip's end. In short-term mode the month and
             ' year come from Bis_Monat and Bis_Jahr, which the checks above never tested for
-            ' numbers.
-            days = DateTime.DaysInMonth(CType(Bis_Jahr, Integer), CType(Bis_Monat, Integer))       ' Calculate last day in month
+            ' numbers, so an empty or non-numeric month or year is reported here.
+            Try
+                days = DateTime.DaysInMonth(CType(Bis_Jahr, Integer), CType(Bis_Monat, Integer))       ' Calculate last day in month
+            Catch ex As Exception
+                Fehler.Text = "FEHLER"
+                Fehlertext.Text = "FEHLER" & vbNewLine & "Bitte selektieren sie" & vbNewLine & "Monat und Jahr als Zahl"
+                If Sprache.Text = "E" Then
+                    Fehler.Text = "ERROR"
+                    Fehlertext.Text = "ERROR" & vbNewLine & "Please select month and year as numbers"
+                End If
+                Fehler.Left = 410
+                Fehler.Top = 380
+                Fehler.Visible = True
+                Fehler.BringToFront()
+                Refresh()
+                KarteBeschreiben.Visible = False
+                GueltigBis = True
+                CheckEntries = -1
+                Exit Function
+            End Try
             Bis_Datum = days & "." & Bis_Monat & "." & Bis_Jahr
 
             '

@@ -778,7 +778,7 @@ Partial Public Class RALNONO_Writer
                                         SendKeys.Send("{F4}")
                                     End If
                                 End If
-                                If KarteSchreiben.Text = "Karte Lesen" Then
+                                If KarteSchreiben.Text = "Karte Lesen" Or KarteSchreiben.Text = "Read chip" Then
                                     Ab_Monat.Enabled = False
                                     Ab_Jahr.Enabled = False
                                     AB_Tag.Enabled = False
@@ -813,8 +813,8 @@ Partial Public Class RALNONO_Writer
                             ModusKurz.ForeColor = Color.White
                             Modus.Text = "Long term"
                         Else
-                            ModusLang.ForeColor = Color.White
-                            ModusKurz.ForeColor = Color.Yellow
+                            ModusLang.ForeColor = Color.Yellow
+                            ModusKurz.ForeColor = Color.White
                             Modus.Text = "Langzeit"
                         End If
                         If KarteSchreiben.Text = "Karte Lesen" Or KarteSchreiben.Text = "Read chip" Then
@@ -876,7 +876,7 @@ Partial Public Class RALNONO_Writer
 
                 If isESP32 Then
 
-                    If B11 = "FTP2Handy" Or B11 = "Betriebs_" Or B11 = "Verloren_" Or B11 = "OOS_" Or B11 = "ISFrg_" Then
+                    If B11 = "FTP2Handy" Or B11 = "Betriebs" Or B11 = "Verloren" Or B11 = "OOS" Or B11 = "ISFrg" Then
                         ChipFlag = 3
                         BedienerName.Text = ""
                         FirmaName.Text = ""

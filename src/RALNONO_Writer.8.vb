@@ -272,7 +272,7 @@ Partial Public Class RALNONO_Writer
         Dim Laenge1 As Integer
         If uP_Antworten.Text.Contains("Bediener2OK") = True Then
             If Baustellen.Text.Length > 16 Then
-                Baustelle = Baustellen.Text.Substring(16)
+                Baustelle = Baustellen.Text.Substring(0, 16)
                 Baustelle = Baustelle.Trim()
                 Laenge = Baustelle.Length
                 For i = Laenge To 16
@@ -540,7 +540,8 @@ Partial Public Class RALNONO_Writer
         End If
     End Sub
     Private Sub Timer12_Tick(sender As Object, e As EventArgs) Handles Timer12.Tick
-        If uP_Antworten.Text.Contains("Fertig") = True Or uP_Antworten.Text.Contains("") = True Then
+        ' A write ends with the writer's Fertig or FehlerAnPC. A read has no such answer.
+        If uP_Antworten.Text.Contains("Fertig") = True Or uP_Antworten.Text.Contains("FehlerAnPC") = True Or KarteSchreiben.Text = "Karte Lesen" Or KarteSchreiben.Text = "Read chip" Then
             Dim vUp2 As String
             BusyW.Visible = False
 

@@ -61,6 +61,12 @@ Public Class KartenTests
             s.Form.Pruefe1.PerformClick()
             Assert.True(s.Form.KarteBeschreiben.Visible)
             s.Form.KarteBeschreiben.PerformClick()
+            s.Warten(Function() s.Form.uP_Antworten.Text.Contains("GueltAbOK"), "last block taken")
+            Schreiber.Signal("STOP")
+            s.Laufen(2000)
+            Dim VorDerAntwort As Boolean = s.Form.fuenf.Visible
+            Schreiber.Signal("CONT")
+            Assert.False(VorDerAntwort)
             s.Warten(Function() s.Form.fuenf.Visible AndAlso Schreiber.Chip().Length = 14, "chip written")
             Assert.Equal(Nutzerchip(), Schreiber.Chip())
             Assert.Equal({"Muster Bau,Max Fahrer,04A1B2C3,Neue Karte"}, File.ReadAllLines("C:\RENVATOR\UID-Karten\UID.csv"))
@@ -79,7 +85,7 @@ Public Class KartenTests
     Public Sub ShortTermChipCarriesItsPeriodAndNeinClosesThePort()
         Using s As New Sitzung("COM1")
             s.Starten()
-            s.Lizenz()
+            s.Lizenz(baustelle:="Baustelle Nord-Ost 12")
             LeerkarteLesen(s)
             s.Form.ModusKurz.PerformClick()
             Dim Ab As Date = Now.Date.AddDays(1)
@@ -96,6 +102,7 @@ Public Class KartenTests
             Dim Chip As String() = Schreiber.Chip()
             Assert.Equal("0|2**47##11**_____", Chip(1))
             Assert.Equal("1|" & Sekunden(Ab.AddDays(2).AddHours(17).AddMinutes(30)), Chip(2))
+            Assert.Equal("6|Baustelle Nord-O", Chip(7))
             Assert.Equal("12|" & Sekunden(Ab.AddHours(8)), Chip(13))
 
             Schreiber.Wegnehmen()
@@ -181,6 +188,18 @@ Public Class KartenTests
     End Sub
 
     <Fact>
+    Public Sub FunctionChipLaidForUserDataIsOfferedEmpty()
+        Using s As New Sitzung("COM1")
+            s.Starten()
+            s.Lizenz()
+            Schreiber.Auflegen("#|0A0A0A0A", "0|0**47##11**_____", "1|OOS_____________", "2|OOS_____________")
+            s.Form.KarteBeschreibenToolStripMenuItem.PerformClick()
+            s.Warten(Function() s.Form.FirmaName.Visible, "chip read")
+            Assert.Equal({"", "", "0"}, {s.Form.FirmaName.Text, s.Form.BedienerName.Text, s.Form.FabrikationsNr.Text})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CardJobWithoutSavedPortSaysSoAndSendsNothing()
         Using s As New Sitzung()
             s.Starten()
@@ -213,6 +232,13 @@ Public Class KartenTests
             s.Form.GueltigMonat.Text = ""
             s.Form.KarteBeschreiben.PerformClick()
             Assert.Equal("FEHLER" & vbCrLf & "Bitte selektieren sie" & vbCrLf & "einen MONAT", s.Form.Fehlertext.Text)
+            Assert.False(s.Form.KarteBeschreiben.Visible)
+
+            s.Form.GueltigMonat.Text = "06"
+            s.Form.Pruefe1.PerformClick()
+            s.Form.GueltigJahr.Text = "20x7"
+            s.Form.KarteBeschreiben.PerformClick()
+            Assert.Equal("FEHLER" & vbCrLf & "Bitte selektieren sie" & vbCrLf & "Monat und Jahr als Zahl", s.Form.Fehlertext.Text)
             Assert.False(s.Form.KarteBeschreiben.Visible)
             Assert.Empty(File.ReadAllText("C:\RENVATOR\UID-Karten\UID.csv"))
         End Using

@@ -94,19 +94,19 @@ Friend Class Sitzung
 
     ''' <summary>
     ''' Begins behind the licence check: the lists, labels and RichTextBox1 lines as LizenzLesen
-    ''' leaves them for the record "Baustelle1|4711,:A1#4712,:A2|Mieter GmbH|ende|0".
+    ''' leaves them for the record "baustelle|4711,:A1#4712,:A2|Mieter GmbH|ende|0".
     ''' </summary>
-    Public Sub Lizenz(Optional ende As String = "2030.12")
+    Public Sub Lizenz(Optional ende As String = "2030.12", Optional baustelle As String = "Baustelle1")
         With Form
-            .RichTextBox1.Text = "Baustelle1|4711,:A1#4712,:A2|Mieter GmbH|" & ende & "|0"
-            .Baustellen.Items.Add("Baustelle1")
-            .Baustellen.Text = "Baustelle1"
-            .AlleBaustellen.Items.Add("Baustelle1")
+            .RichTextBox1.Text = baustelle & "|4711,:A1#4712,:A2|Mieter GmbH|" & ende & "|0"
+            .Baustellen.Items.Add(baustelle)
+            .Baustellen.Text = baustelle
+            .AlleBaustellen.Items.Add(baustelle)
             .Aufzug_Fab_Nr.Items.Add("4711,:A1#4712,:A2")
             .Mietername.Items.Add("Mieter GmbH")
             .Mietende.Items.Add(ende)
             For Each Aufzug As String() In {({"4711", "A1"}), ({"4712", "A2"})}
-                .BaustellenListe.Items.Add("Baustelle1")
+                .BaustellenListe.Items.Add(baustelle)
                 .AufzListe.Items.Add(Aufzug(1))
                 .FabListe.Items.Add(Aufzug(0))
                 .AufzugNummer.Items.Add(Aufzug(1))
@@ -172,6 +172,11 @@ Public Class Kartenschreiber
     Public Function Chip() As String()
         Return File.ReadAllLines(ChipDatei)
     End Function
+
+    ''' <summary>Holds the writer (SIGSTOP) or lets it go on (SIGCONT), as a writer busy with a chip.</summary>
+    Public Sub Signal(name As String)
+        Process.Start("kill", "-" & name & " " & Prozesse(1).Id).WaitForExit()
+    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each p As Process In Prozesse
