@@ -244,6 +244,25 @@ Partial Public Class RALNONO_Writer
 
         ' The read or read-and-write command is sent only after the port check returned 10 and the
         ' port was opened.
+        SendeStartbefehl(Lesen)
+
+        VonESP32gesendet.Text = ""
+        zwei.Visible = True
+        VonESP32gesendet.Visible = True
+        Refresh()
+        ' The label is reset to "0" before Timer1 is enabled. The timer then ticks every 100 ms.
+        Timer1IstBereitsAktiv.Text = "0"
+        Timer1.Interval = 100
+        Timer1.Enabled = True
+
+        einsAbbruch2.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Sends the read command or the read-and-write command and says so in einsAbbruch. Both
+    ''' commands are 9 characters long, with the read command padded by underscores.
+    ''' </summary>
+    Private Sub SendeStartbefehl(Lesen As Boolean)
         If Lesen Then
             Send("Lesen____")
             einsAbbruch.Text = "Befehl zum Lesen gesendet"
@@ -257,17 +276,6 @@ Partial Public Class RALNONO_Writer
                 einsAbbruch.Text = "Read and write command sent"
             End If
         End If
-
-        VonESP32gesendet.Text = ""
-        zwei.Visible = True
-        VonESP32gesendet.Visible = True
-        Refresh()
-        ' The label is reset to "0" before Timer1 is enabled. The timer then ticks every 100 ms.
-        Timer1IstBereitsAktiv.Text = "0"
-        Timer1.Interval = 100
-        Timer1.Enabled = True
-
-        einsAbbruch2.Visible = False
     End Sub
 
     Private Sub FirmaName_LostFocus(sender As Object, e As EventArgs) Handles FirmaName.LostFocus

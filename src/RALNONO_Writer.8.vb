@@ -783,20 +783,10 @@ Partial Public Class RALNONO_Writer
             einsOK.Visible = True
             OeffneComPort(USB_ComPort.Text)
             If KarteSchreiben.Text = "Karte Lesen" Or KarteSchreiben.Text = "Read chip" Then
-                ' Both start commands are 9 characters long, with the read command padded by
-                ' underscores.
-                Send("Lesen____")
-                einsAbbruch.Text = "Befehl zum Lesen gesendet"
-                If Sprache.Text = "E" Then
-                    einsAbbruch.Text = "Read command sent"
-                End If
+                SendeStartbefehl(True)
             Else
                 If KarteSchreiben.Text = "Karte beschreiben" Or KarteSchreiben.Text = "Write chip" Then
-                    Send("LeseSchrb")
-                    einsAbbruch.Text = "Befehl zum Lesen und Schreiben gesendet"
-                    If Sprache.Text = "E" Then
-                        einsAbbruch.Text = "Read and write command sent"
-                    End If
+                    SendeStartbefehl(False)
                 End If
             End If
 
