@@ -292,7 +292,7 @@ Partial Public Class RALNONO_Writer
     End Sub
 
 
-    Private Sub FirmaName_KeyPress(sender As Object, e As KeyEventArgs) Handles FirmaName.KeyDown
+    Private Sub FirmaName_KeyDown(sender As Object, e As KeyEventArgs) Handles FirmaName.KeyDown
         Label9.Visible = True
         FabrikationsNr.Visible = True
 
@@ -315,7 +315,7 @@ Partial Public Class RALNONO_Writer
         FirmaName.DroppedDown = True                    ' Show picklist
     End Sub
 
-    Private Sub BedienerName_KeyPress(sender As Object, e As KeyEventArgs) Handles BedienerName.KeyDown
+    Private Sub BedienerName_KeyDown(sender As Object, e As KeyEventArgs) Handles BedienerName.KeyDown
         Label9.Visible = True
         FabrikationsNr.Visible = True
 

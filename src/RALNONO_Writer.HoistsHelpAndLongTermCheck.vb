@@ -241,7 +241,7 @@ Partial Public Class RALNONO_Writer
         MessageBox.Show("Please restart this application.", "Language switch", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AufzgHinweis.Click
+    Private Sub AufzgHinweis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AufzgHinweis.Click
         If Sprache.Text = "E" Then
             MessageBox.Show("Select multiple hoists:" + vbCrLf + vbCrLf +
                             "1.) If ALL hoists are to be selected," + vbCrLf +

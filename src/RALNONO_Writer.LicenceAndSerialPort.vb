@@ -281,7 +281,7 @@ Partial Public Class RALNONO_Writer
         End If
     End Sub
 
-    Private Sub RALNONO_Logger_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub RALNONO_Writer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' _________ Form wunschgemäß positionieren ___________________
         FormBorderStyle = Windows.Forms.FormBorderStyle.None ' Form persönlich positionieren

@@ -4,7 +4,7 @@ Imports System.IO
 Partial Public Class RALNONO_Writer
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles ModusKurz.Click
+    Private Sub ModusKurz_Click(sender As Object, e As EventArgs) Handles ModusKurz.Click
         '  auf Kurzzeit umschalten
         If KarteSchreiben.Text <> "Karte Lesen" And KarteSchreiben.Text <> "Read chip" Then
             ModusKurz.ForeColor = Color.Yellow

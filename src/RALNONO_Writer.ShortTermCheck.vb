@@ -810,7 +810,7 @@ Partial Public Class RALNONO_Writer
     End Sub
 
 
-    Private Sub Button2_Click_1(sender As Object, e As EventArgs) Handles ModusLang.Click
+    Private Sub ModusLang_Click(sender As Object, e As EventArgs) Handles ModusLang.Click
         ' The mode switch is ignored while the tool is in read mode, which is detected by the
         ' button text in either language.
         If (KarteSchreiben.Text <> "Karte Lesen") And (KarteSchreiben.Text <> "Read chip") Then
