@@ -17,7 +17,6 @@ Partial Public Class RALNONO_Writer
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick   '========================================================================================================================
         Dim Zeile As Integer = 0 'Zeile im Array mit den empfangenen Zeilen
         Dim Zeile1 As String
-        Dim UPAntwort As String = uP_Antworten.Text
 
         NurRENVATOR.Visible = False
 
@@ -188,15 +187,12 @@ Partial Public Class RALNONO_Writer
             Dim F3 As String = ""
             Dim F4 As String = ""
             Dim F5 As String = ""
-            Dim flagAB_BIS As Integer = 0
-            Dim FTPReady As Boolean = False
-            Dim Prio3 As String = "" 'Jahr
-            Dim Prio2 As String = "" 'Monat
-            Dim Prio5 As String = "" 'Tag
-            Dim Prio6 As String = "" 'Stunde
-            Dim Prio7 As String = "" 'Minute
-            Dim Prio As Boolean = False
-            Dim JahrKarte, ITest, flagAB_BIS1, flagAB_BIS2, flagAB_BIS3, flagAB_BIS4, flagAB_BIS5, flagAB_BIS6, flagAB_BIS7, flagAB_BIS8 As Integer
+            Dim ChipJahr As String = ""
+            Dim ChipMonat As String = ""
+            Dim ChipTag As String = ""
+            Dim ChipStunde As String = ""
+            Dim ChipMinute As String = ""
+            Dim StartGelesen As Boolean = False
             ' The flag is set once, so this block runs only on the first read after start.
             If Timer1IstBereitsAktiv.Text = "0" Then
                 A1 = ""
@@ -214,8 +210,6 @@ Partial Public Class RALNONO_Writer
             ' The debug log is restarted on each read. The lines after it record every
             ' received line and the parsed site, tenant and serial.
             MeldungenVon_uP.Text = "Start" & vbNewLine
-            Dim AB As Boolean = False
-            Dim AktuellerBesitzer As String = ""
             ' The whole receive buffer is parsed again from the first line on every pass.
             ' Fields are picked by their number prefix, so their order in the buffer does not
             ' matter for fields 1 to 11.
@@ -313,49 +307,32 @@ Partial Public Class RALNONO_Writer
                         ' of these three values is parsed as a date.
                         If Zeile1 = "1|________________" Or Zeile1 = "1|OOS_____________" Or Zeile1 = "1|ISFrg___________" Then  'ist beim OOS und ISFrg lesen leer
                         Else
-                            Dim A22 As String = Zeile1.Substring(2).Trim
-                            Dim myDouble As Double = CType(A22, Double)
+                            Dim Sekunden As Double = CDbl(Zeile1.Substring(2).Trim)
                             ' Stored times are seconds counted from midnight at the start of
                             ' 2000. For example, 86400 is one day after that base and 3600 is
                             ' one hour after it. The base has Kind Local, so ToLocalTime does
                             ' not shift it and the count is read as local time.
                             Dim Zeit1 As New DateTime(2000, 1, 1, 0, 0, 0, 0, DateTimeKind.Local)
-                            Zeit1 = Zeit1.AddSeconds(myDouble).ToLocalTime
+                            Zeit1 = Zeit1.AddSeconds(Sekunden).ToLocalTime
 
-                            Prio3 = Zeit1.ToString("yyyy")
-                            Prio2 = Zeit1.ToString("MM")
-                            Prio5 = Zeit1.ToString("dd")
-                            Prio6 = Zeit1.ToString("HH")
-                            Prio7 = Zeit1.ToString("mm")
+                            ChipJahr = Zeit1.ToString("yyyy")
+                            ChipMonat = Zeit1.ToString("MM")
+                            ChipTag = Zeit1.ToString("dd")
+                            ChipStunde = Zeit1.ToString("HH")
+                            ChipMinute = Zeit1.ToString("mm")
                             ' Rebuilding from the formatted parts drops the seconds. For
                             ' example, 12:34:56 becomes 12:34, so the expiry check below
                             ' compares whole minutes.
-                            Zeit1 = Date.ParseExact(Prio3 & "-" & Prio2 & "-" & Prio5 & " " & Prio6 & ":" & Prio7, "yyyy-MM-dd HH:mm", Nothing)
-                            Dim dt As String = Prio3 & "-" & Prio2 & "-" & Prio5
-                            DateTimePickerBIS.Value = Date.Parse(dt)
-
-                            Dim S4 As String = Prio3 & "-" & Prio2 & "-" & Prio5
-                            DateTimePickerLang.Value = Date.Parse(S4)
-                            Bis_Monat.Text = Prio2
-                            Bis_Jahr.Text = Prio3
-                            Bis_Tag.Text = Prio5
-                            JahrKarte = Prio3
-                            ITest = Now.ToString("yyyy")
-
-                            flagAB_BIS1 = Prio2
-                            flagAB_BIS2 = Now.ToString("MM")
+                            Zeit1 = Date.ParseExact(ChipJahr & "-" & ChipMonat & "-" & ChipTag & " " & ChipStunde & ":" & ChipMinute, "yyyy-MM-dd HH:mm", Nothing)
+                            Dim EndeDatum As String = ChipJahr & "-" & ChipMonat & "-" & ChipTag
+                            DateTimePickerBIS.Value = Date.Parse(EndeDatum)
+                            DateTimePickerLang.Value = Date.Parse(EndeDatum)
+                            Bis_Monat.Text = ChipMonat
+                            Bis_Jahr.Text = ChipJahr
+                            Bis_Tag.Text = ChipTag
 
                             AchtungText.Text = ""
                             Achtung.Visible = False
-                            '-- Bis Tag
-                            flagAB_BIS3 = Prio5
-                            flagAB_BIS4 = Now.ToString("dd")
-
-                            flagAB_BIS5 = Prio6
-                            flagAB_BIS6 = Now.ToString("HH")
-
-                            flagAB_BIS7 = Prio7
-                            flagAB_BIS8 = Now.ToString("mm")
                             ' End minus now. A negative value means the end time has passed.
                             ' For example, an end one minute ago gives -60.
                             Dim Differenz As Double = Zeit1.Subtract(Now).TotalSeconds
@@ -633,54 +610,35 @@ Partial Public Class RALNONO_Writer
                     ElseIf Zeile1.StartsWith("12|") Then  'Start der Gültigkeit
                         ' Set before the blank check. This means that even a blank start field
                         ' stops the long-term default below from being applied on later lines.
-                        Prio = True
+                        StartGelesen = True
                         If Zeile1 = "12|________________" Then 'wird nicht ausgeführt
 
                         Else
-                            Dim A21 As String = ""
                             Dim ModusNr As Integer = 0
                             Try
                                 ' The Try is the mode switch. If the first character after
                                 ' "12|" converts to an integer, the chip is short term. Any
                                 ' other character throws, and the Catch below sets long term.
-                                A21 = Zeile1.Substring(3, 1)
-                                ModusNr = CInt(A21)
+                                ModusNr = CInt(Zeile1.Substring(3, 1))
                                 If Sprache.Text = "E" Then
                                     Modus.Text = "Short term"
                                 Else
                                     Modus.Text = "Kurzzeit"
                                 End If
-                                Bis_Monat.Text = Prio2
-                                Bis_Jahr.Text = Prio3
-                                Bis_Tag.Text = Prio5
-                                Bis_Std.Text = Prio6
-                                Bis_Min.Text = Prio7
-                                Dim A22 As String = Zeile1.Substring(3)
-                                Dim myDouble As Double = CType(A22, Double)
+                                Bis_Monat.Text = ChipMonat
+                                Bis_Jahr.Text = ChipJahr
+                                Bis_Tag.Text = ChipTag
+                                Bis_Std.Text = ChipStunde
+                                Bis_Min.Text = ChipMinute
+                                Dim Sekunden As Double = CDbl(Zeile1.Substring(3))
                                 Dim Zeit1 As New DateTime(2000, 1, 1, 0, 0, 0, 0, DateTimeKind.Local)
-                                Zeit1 = Zeit1.AddSeconds(myDouble).ToLocalTime
+                                Zeit1 = Zeit1.AddSeconds(Sekunden).ToLocalTime
 
-                                Prio3 = Zeit1.ToString("yyyy")
-                                Prio2 = Zeit1.ToString("MM")
-                                Prio5 = Zeit1.ToString("dd")
-                                Prio6 = Zeit1.ToString("HH")
-                                Prio7 = Zeit1.ToString("mm")
-
-                                JahrKarte = Prio3
-                                ITest = Now.ToString("yyyy")
-
-                                flagAB_BIS1 = Prio2
-                                flagAB_BIS2 = Now.ToString("MM")
-
-                                '-- Bis Tag
-                                flagAB_BIS3 = Prio5
-                                flagAB_BIS4 = Now.ToString("dd")
-
-                                flagAB_BIS5 = Prio6
-                                flagAB_BIS6 = Now.ToString("HH")
-
-                                flagAB_BIS7 = Prio7
-                                flagAB_BIS8 = Now.ToString("mm")
+                                ChipJahr = Zeit1.ToString("yyyy")
+                                ChipMonat = Zeit1.ToString("MM")
+                                ChipTag = Zeit1.ToString("dd")
+                                ChipStunde = Zeit1.ToString("HH")
+                                ChipMinute = Zeit1.ToString("mm")
                             Catch ex As Exception
                                 ModusLang.ForeColor = Color.Yellow
                                 ModusKurz.ForeColor = Color.White
@@ -688,10 +646,9 @@ Partial Public Class RALNONO_Writer
                                 ' In long-term mode only the year and month are used. The
                                 ' picker is set to day 01 of the end month taken from the 1|
                                 ' line.
-                                Dim S5 As String = Prio3 & "-" & Prio2 & "-01"
-                                DateTimePickerLang.Value = Date.Parse(S5)
-                                GueltigMonat.Text = Prio2
-                                GueltigJahr.Text = Prio3
+                                DateTimePickerLang.Value = Date.Parse(ChipJahr & "-" & ChipMonat & "-01")
+                                GueltigMonat.Text = ChipMonat
+                                GueltigJahr.Text = ChipJahr
                             End Try
                             If Modus.Text = "Langzeit" Or Modus.Text = "Long term" Then
                                 If KarteSchreiben.Text = "Karte Lesen" Or KarteSchreiben.Text = "Read chip" Then
@@ -701,43 +658,27 @@ Partial Public Class RALNONO_Writer
                                     Pruefe1.Visible = True
                                 End If
                             Else '-- Datum für ab Kurzzeit
-                                A21 = Zeile1.Substring(3)
-                                Dim myDouble2 As Double = CType(A21, Double)
+                                Dim Sekunden2 As Double = CDbl(Zeile1.Substring(3))
                                 Dim Zeit2 As New DateTime(2000, 1, 1, 0, 0, 0, 0, DateTimeKind.Local)
-                                Zeit2 = Zeit2.AddSeconds(myDouble2).ToLocalTime
+                                Zeit2 = Zeit2.AddSeconds(Sekunden2).ToLocalTime
 
-                                Prio3 = Zeit2.ToString("yyyy")
-                                Prio2 = Zeit2.ToString("MM")
-                                Prio5 = Zeit2.ToString("dd")
-                                Prio6 = Zeit2.ToString("HH")
-                                Prio7 = Zeit2.ToString("mm")
+                                ChipJahr = Zeit2.ToString("yyyy")
+                                ChipMonat = Zeit2.ToString("MM")
+                                ChipTag = Zeit2.ToString("dd")
+                                ChipStunde = Zeit2.ToString("HH")
+                                ChipMinute = Zeit2.ToString("mm")
                                 ' Minutes are cut down to the ten below, because the
                                 ' start-minute field works in steps of ten. For example, "37"
                                 ' becomes "3" and then "30", and "05" becomes "00".
-                                Prio7 = Prio7.Substring(0, 1)
-                                Prio7 &= "0"
-                                Ab_Monat.Text = Prio2
-                                Ab_Jahr.Text = Prio3
-                                AB_Tag.Text = Prio5
-                                Dim S6 As String = Prio3 & "-" & Prio2 & "-" & Prio5
-                                DateTimePickerAB.Value = Date.Parse(S6)
-                                AB_Std.Text = Prio6
-                                Ab_Min.Text = Prio7
+                                ChipMinute = ChipMinute.Substring(0, 1)
+                                ChipMinute &= "0"
+                                Ab_Monat.Text = ChipMonat
+                                Ab_Jahr.Text = ChipJahr
+                                AB_Tag.Text = ChipTag
+                                DateTimePickerAB.Value = Date.Parse(ChipJahr & "-" & ChipMonat & "-" & ChipTag)
+                                AB_Std.Text = ChipStunde
+                                Ab_Min.Text = ChipMinute
 
-                                JahrKarte = Prio3
-                                ITest = Now.ToString("yyyy")
-
-                                flagAB_BIS1 = Prio2
-                                flagAB_BIS2 = Now.ToString("MM")
-
-                                flagAB_BIS3 = Prio5
-                                flagAB_BIS4 = Now.ToString("dd")
-
-                                flagAB_BIS5 = Prio6
-                                flagAB_BIS6 = Now.ToString("HH")
-
-                                flagAB_BIS7 = Prio7
-                                flagAB_BIS8 = Now.ToString("mm")
                                 ' Now minus start, the reverse order of the expiry check. A
                                 ' negative value means the start is still in the future. The
                                 ' text is appended with &=, so an expiry message and a
@@ -807,7 +748,7 @@ Partial Public Class RALNONO_Writer
                     End If
                     ' This runs for every line, so the mode shows long term until a 12| line
                     ' is reached.
-                    If Prio = False Then  'Langzeitmodus wenn Start/Ende kein Datum
+                    If StartGelesen = False Then  'Langzeitmodus wenn Start/Ende kein Datum
                         If Sprache.Text = "E" Then
                             ModusLang.ForeColor = Color.Yellow
                             ModusKurz.ForeColor = Color.White
@@ -839,17 +780,17 @@ Partial Public Class RALNONO_Writer
                 End If
                 ' The company name spans fields 2 and 3, and the operator name spans fields 4
                 ' and 5. They are joined before the padding is removed.
-                Dim B11 As String = A2 & A3 'Firma
-                Dim A11 As String = A4 & A5 'Bediener
+                Dim ChipFirma As String = A2 & A3 'Firma
+                Dim ChipBediener As String = A4 & A5 'Bediener
                 ' The serial number spans fields 8 to 11. Any "|" left in the joined text is
                 ' removed before the padding is split off.
-                Dim C11 As String = F2 & F3 & F4 & F5 'Fabrikationsnummer
+                Dim ChipFabNr As String = F2 & F3 & F4 & F5 'Fabrikationsnummer
                 If KarteSchreiben.Text = "Karte Lesen" Or KarteSchreiben.Text = "Read chip" Then
                     AufzgHinweis.Visible = False
                     ' A lone "*" has length 1 and does not pass this test. Only a longer
                     ' serial that starts with "*" shows the maintenance hint here.
-                    If C11.Length > 1 Then
-                        If C11.Substring(0, 1) = "*" Then
+                    If ChipFabNr.Length > 1 Then
+                        If ChipFabNr.Substring(0, 1) = "*" Then
                             NurRENVATORWartungspersonal.Visible = True
                             NurRENVATOR.Left = Leerkarte.Left
                             NurRENVATOR.Visible = True
@@ -857,26 +798,26 @@ Partial Public Class RALNONO_Writer
                         End If
                     End If
                 End If
-                C11 = C11.Replace("|", "")
-                Dim Be1() As String
+                ChipFabNr = ChipFabNr.Replace("|", "")
+                Dim Teile() As String
                 ' Fields are padded with underscores, and only the text before the first
                 ' underscore is kept. For example, "Muster______" becomes "Muster". A name
                 ' that contains an underscore is therefore cut at that underscore.
-                Be1 = B11.Split("_"c)
-                B11 = Be1(0)
-                Be1 = A11.Split("_"c)
-                A11 = Be1(0)
-                Be1 = C11.Split("_"c)
-                C11 = Be1(0)
-                Be1 = A6.Split("_"c)
-                A6 = Be1(0)
-                Be1 = F1.Split("_"c)
-                F1 = Be1(0)
+                Teile = ChipFirma.Split("_"c)
+                ChipFirma = Teile(0)
+                Teile = ChipBediener.Split("_"c)
+                ChipBediener = Teile(0)
+                Teile = ChipFabNr.Split("_"c)
+                ChipFabNr = Teile(0)
+                Teile = A6.Split("_"c)
+                A6 = Teile(0)
+                Teile = F1.Split("_"c)
+                F1 = Teile(0)
                 Dim Geleert As Boolean = False
 
                 If isESP32 Then
 
-                    If B11 = "FTP2Handy" Or B11 = "Betriebs" Or B11 = "Verloren" Or B11 = "OOS" Or B11 = "ISFrg" Then
+                    If ChipFirma = "FTP2Handy" Or ChipFirma = "Betriebs" Or ChipFirma = "Verloren" Or ChipFirma = "OOS" Or ChipFirma = "ISFrg" Then
                         ChipFlag = 3
                         BedienerName.Text = ""
                         FirmaName.Text = ""
@@ -935,15 +876,15 @@ Partial Public Class RALNONO_Writer
                                 Baustellen.Text = A6
                                 ChipFlag += 1
                             End If
-                            gefunden = FabNr.FindStringExact(C11)
+                            gefunden = FabNr.FindStringExact(ChipFabNr)
                             ' Skipped while the caption is "Init", so FabrikationsNr keeps its
                             ' current value and ChipFlag is not increased.
                             If KarteSchreiben.Text <> "Init" Then
                                 ' A serial of "*" is accepted even when FabNr does not list
                                 ' it.
-                                If gefunden >= 0 Or FabrikationsNr.Text = "*" Or C11 = "*" Then
+                                If gefunden >= 0 Or FabrikationsNr.Text = "*" Or ChipFabNr = "*" Then
                                     '28.12.2018 Ins Feld Aufzug die Fabrikationsnummer schreiben, wenn der Text = '*' entspricht
-                                    If FabrikationsNr.Text = "*" Or C11 = "*" Then   'Wartung von Fabrikationsnummer 0
+                                    If FabrikationsNr.Text = "*" Or ChipFabNr = "*" Then   'Wartung von Fabrikationsnummer 0
                                         NurRENVATORWartungspersonal.Visible = True
                                         NurRENVATOR.Left = Leerkarte.Left
                                         NurRENVATOR.Visible = True
@@ -952,7 +893,7 @@ Partial Public Class RALNONO_Writer
                                         NurRENVATORWartungspersonal.Visible = False
                                         NurRENVATOR.Visible = False
                                     End If
-                                    FabrikationsNr.Text = C11
+                                    FabrikationsNr.Text = ChipFabNr
                                     ChipFlag += 1
                                 End If
                             End If
@@ -1022,8 +963,7 @@ Partial Public Class RALNONO_Writer
                     ' only the mode labels are made visible.
                     If A1.Length >= 1 Then 'Modus
                         A1 = A1.Substring(0, 1)
-                        Dim Ba7 As Integer = CType(A1, Integer)
-                        Select Case Ba7
+                        Select Case CInt(A1)
                             Case 1
                                 ModusLang.ForeColor = Color.Yellow
                                 ModusKurz.ForeColor = Color.White
@@ -1066,9 +1006,9 @@ Partial Public Class RALNONO_Writer
                         Modus.Visible = True
                     End If
                     If Geleert = False Then
-                        FabrikationsNr.Text = C11
-                        BedienerName.Text = A11
-                        FirmaName.Text = B11
+                        FabrikationsNr.Text = ChipFabNr
+                        BedienerName.Text = ChipBediener
+                        FirmaName.Text = ChipFirma
                     End If
                     ' In write mode a command card leaves the name and serial fields empty and
                     ' offers the company list instead.
@@ -1151,8 +1091,7 @@ Partial Public Class RALNONO_Writer
                     Geleert = True
                     If A1.Length >= 1 Then 'Modus
                         A1 = A1.Substring(0, 1)
-                        Dim Ba7 As Integer = CType(A1, Integer)
-                        Select Case Ba7
+                        Select Case CInt(A1)
                             Case 1
                                 ModusLang.ForeColor = Color.Yellow
                                 ModusKurz.ForeColor = Color.White
@@ -1199,7 +1138,7 @@ Partial Public Class RALNONO_Writer
                     End If
                     Label9.Visible = True
                     FabrikationsNr.Visible = True
-                    FabrikationsNr.Text = C11
+                    FabrikationsNr.Text = ChipFabNr
 
                     '---
                     Dim idx As Integer
@@ -1208,35 +1147,35 @@ Partial Public Class RALNONO_Writer
                     For idx = 0 To AufzugNummer.Items.Count - 1
                         AufzugNummer.SetSelected(idx, False)
                     Next
-                    ' FabrikationsNr was set to C11 just above, so the search uses the serials
-                    ' read from the chip.
-                    Dim suchttext As String = FabrikationsNr.Text.Trim
+                    ' FabrikationsNr was set to ChipFabNr just above, so the search uses the
+                    ' serials read from the chip.
+                    Dim FabNrText As String = FabrikationsNr.Text.Trim
                     ' One chip can hold several serial numbers separated by commas. For
                     ' example, "123,456" is split into "123" and "456", and each is looked up
                     ' on its own.
-                    Dim wortarray() As String = suchttext.Split(","c)
-                    For idx = 0 To wortarray.Length - 1
-                        Dim buchstabe As String = wortarray(idx)
+                    Dim FabNummern() As String = FabNrText.Split(","c)
+                    For idx = 0 To FabNummern.Length - 1
+                        Dim FabNrEintrag As String = FabNummern(idx)
 
                         ' FabListe, BaustellenListe and AufzListe are read at the same index,
                         ' so the three lists must stay aligned row by row. A lift is selected
                         ' only when the site at that index equals the chip's site A6.
-                        Dim foundIndex As Integer = FabListe.FindStringExact(buchstabe)
+                        Dim FabIndex As Integer = FabListe.FindStringExact(FabNrEintrag)
 
-                        If foundIndex >= 0 Then  'Wenn jetzt an der Stelle der Fabrikationsnummer eine Baustelle übereinstimmt
-                            Dim buchstabe2 As String = CStr(BaustellenListe.Items(foundIndex))
-                            If buchstabe2 = A6 Then
-                                Dim buchstabe3 As String = CStr(AufzListe.Items(foundIndex))
-                                Dim foundIndex8 As Integer = AufzugNummer.FindStringExact(buchstabe3)
-                                If foundIndex8 >= 0 Then
-                                    AufzugNummer.SetSelected(foundIndex8, True)
+                        If FabIndex >= 0 Then  'Wenn jetzt an der Stelle der Fabrikationsnummer eine Baustelle übereinstimmt
+                            Dim FabNrBaustelle As String = CStr(BaustellenListe.Items(FabIndex))
+                            If FabNrBaustelle = A6 Then
+                                Dim FabNrAufzug As String = CStr(AufzListe.Items(FabIndex))
+                                Dim AufzugIndex As Integer = AufzugNummer.FindStringExact(FabNrAufzug)
+                                If AufzugIndex >= 0 Then
+                                    AufzugNummer.SetSelected(AufzugIndex, True)
                                 End If
                             End If
                         End If
                     Next
                     '---'Nov 2018
-                    BedienerName.Text = A11
-                    FirmaName.Text = B11
+                    BedienerName.Text = ChipBediener
+                    FirmaName.Text = ChipFirma
                     Try
                         Dim myFile As String = "C:\RENVATOR\bin\Firmen.txt"
                         FirmaName.Items.Clear()
