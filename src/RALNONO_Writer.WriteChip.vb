@@ -15,22 +15,22 @@ Partial Public Class RALNONO_Writer
         Dim FirmaName_UID As String
         Dim UID_Des As String
         Dim Stat As String
-        Dim schrottliste As String
+        Dim ModusBlock As String
         Dim Firmenname As String
         Dim Fahrerliste_Eintrag As String
         Dim Fahrerliste_Eintrag_index As Integer
-        Dim Knietschkeks As String
+        Dim ESP32Kennung As String
         Dim Fahrername As String
         Dim UID_Text As String
 
-        Dim test As Integer = CheckEntries()
+        Dim Pruefergebnis As Integer = CheckEntries()
 
         ' A negative result from CheckEntries ends the click before any text is changed or
         ' anything is sent.
-        If test < 0 Then
+        If Pruefergebnis < 0 Then
             Exit Sub
         Else
-            Knietschkeks = "**47##11**"
+            ESP32Kennung = "**47##11**"
 
             'Bereinigung der Buchstaben und Zeichen, die nicht geschrieben werden können und zu Fehlern führen
             FirmaName.Text = FirmaName.Text.Replace("*", "")
@@ -173,33 +173,32 @@ Partial Public Class RALNONO_Writer
             ' Only these two exact mode texts give prefix "1". Any other text, including an empty
             ' one, gives "2".
             If (Modus.Text = "Langzeit" Or Modus.Text = "Long term") Then
-                schrottliste = "1" & Knietschkeks
+                ModusBlock = "1" & ESP32Kennung
             Else
-                schrottliste = "2" & Knietschkeks
+                ModusBlock = "2" & ESP32Kennung
             End If
 
             'Check if last block is ful with "_" - in case of wrong karta
             'Aktualisierung letzter Datenblock mit "_"
-            For cnt As Integer = schrottliste.Length To 16
+            For cnt As Integer = ModusBlock.Length To 16
 
-                schrottliste = schrottliste & "_"
+                ModusBlock = ModusBlock & "_"
 
             Next cnt
 
-            Send(schrottliste) 'Datenblock 7 und 8 beschreiben
+            Send(ModusBlock) 'Datenblock 7 und 8 beschreiben
 
             'Pruefung ob Verloren Box angehakt ist
             If VerlorenBox.Visible = True Then
                 ' For a lost card, the same block is sent a second time, followed by a 100 ms
                 ' pause on the UI thread.
-                Send(schrottliste)
+                Send(ModusBlock)
                 Threading.Thread.Sleep(100)
             End If
 
             Dim pfad As String
 
-            ' The Exists and Delete calls below repeat this path as a literal, so a change here
-            ' must be made there too. AppendAllText creates the file but not the folder.
+            ' AppendAllText creates the file but not the folder.
             pfad = "C:\RENVATOR\UID-Karten\UID.csv"
 
             'Bei Skip wird der letzte gewählte Name eingesetzt. Bei Verlorene Karte kann nicht geskipped werden
@@ -221,12 +220,6 @@ Partial Public Class RALNONO_Writer
                         Fahrerliste_Eintrag = Firmenname & "," & Fahrername
                         UID_Text = U_Id.Text.Trim
                         Fahrerliste_Eintrag_index = FahrerListe.FindStringExact(Fahrerliste_Eintrag)
-
-                        Dim Skip As Boolean = False
-                        ' Skip is computed here but not read anywhere in this method.
-                        If Fahrerliste_Eintrag_index >= 0 Then
-                            Skip = True
-                        End If
 
                         Dim UID_Listenindex As Integer = UID_Liste.FindStringExact(UID_Text) 'Ermittlung Index von UID
 
@@ -256,8 +249,8 @@ Partial Public Class RALNONO_Writer
                             ' row at a time. Each row is "Firma,Fahrer,UID,Status", for example
                             ' "Firma A,Fahrer B,ABC123,Neue Karte". If a write fails partway, the
                             ' file stays incomplete.
-                            If System.IO.File.Exists("C:\RENVATOR\UID-Karten\UID.csv") Then
-                                System.IO.File.Delete("C:\RENVATOR\UID-Karten\UID.csv")
+                            If System.IO.File.Exists(pfad) Then
+                                System.IO.File.Delete(pfad)
                             End If
                             For Index As Integer = 0 To FahrerListe.Items.Count - 1
                                 FirmaName_UID = FahrerListe.Items(Index)
@@ -271,8 +264,8 @@ Partial Public Class RALNONO_Writer
 
                         'Die Karte wurde RICHTIG geskipped und ist neu
                         If UID_Listenindex < 0 Then
-                            If System.IO.File.Exists("C:\RENVATOR\UID-Karten\UID.csv") Then
-                                System.IO.File.Delete("C:\RENVATOR\UID-Karten\UID.csv")
+                            If System.IO.File.Exists(pfad) Then
+                                System.IO.File.Delete(pfad)
                             End If
                             For Index As Integer = 0 To FahrerListe.Items.Count - 1
                                 FirmaName_UID = FahrerListe.Items(Index)
@@ -303,8 +296,8 @@ Partial Public Class RALNONO_Writer
                 ' its UID.
                 NeuVerloren.Items.Item(Fahrerliste_Eintrag_index) = "Verloren"
 
-                If System.IO.File.Exists("C:\RENVATOR\UID-Karten\UID.csv") Then
-                    System.IO.File.Delete("C:\RENVATOR\UID-Karten\UID.csv")
+                If System.IO.File.Exists(pfad) Then
+                    System.IO.File.Delete(pfad)
                 End If
                 For Index As Integer = 0 To FahrerListe.Items.Count - 1
                     FirmaName_UID = FahrerListe.Items(Index)
