@@ -21,7 +21,7 @@ Partial Public Class RALNONO_Writer
         Dim AKTUELL, AB_DatumZeit, BIS_DatumZeit As DateTime
         Dim AB_Datum, BIS_Datum As DateTime
         Dim DifBIS_AKTUELL, DifBIS_AB As Double
-        Dim SQL_PRUEF_ID, Suche As String
+        Dim Pruef_UID, FirmaBediener As String
 
         Dim RALNONO_Aut_Jahr, RALNONO_Aut_Mon, RALNONO_Aut_Tag As String
         Dim RALNONO_Aut_Std, RALNONO_Aut_Min As String
@@ -386,8 +386,6 @@ Partial Public Class RALNONO_Writer
 
         End Try
 
-        Dim DayOfTheWeek As Integer = AKTUELL.DayOfWeek
-        Dim DerTaggibt As String = CType(DayOfTheWeek, String)
 
 
         'RICHTIG Prüfung 2
@@ -449,8 +447,6 @@ Partial Public Class RALNONO_Writer
 
         End Try
 
-        DayOfTheWeek = AKTUELL.DayOfWeek
-        DerTaggibt = CType(DayOfTheWeek, String)
 
 
         'RICHTIG Prüfung 4
@@ -567,29 +563,29 @@ Partial Public Class RALNONO_Writer
 
 
         '----------------------------------------------------------------------
-        Dim Ziffer As Integer
+        Dim UID_Index As Integer
 
-        SQL_PRUEF_ID = U_Id.Text.Trim
+        Pruef_UID = U_Id.Text.Trim
 
         ' UID_Liste and FahrerListe are read with the same index, so both lists must hold their
         ' entries in the same order and count. The entry found here picks the company and user
         ' shown in the question below.
-        Ziffer = UID_Liste.FindStringExact(SQL_PRUEF_ID)
+        UID_Index = UID_Liste.FindStringExact(Pruef_UID)
 
-        If Ziffer >= 0 Then
+        If UID_Index >= 0 Then
 
 
             ' Der uid String wurde in der liste gefunden
-            Suche = FahrerListe.Items(Ziffer)
+            FirmaBediener = FahrerListe.Items(UID_Index)
 
             If Sprache.Text = "E" Then
                 Frage1 = "This card was already in use for Company, User:" + System.Environment.NewLine
-                Frage1 = Frage1 + Suche + System.Environment.NewLine
+                Frage1 = Frage1 + FirmaBediener + System.Environment.NewLine
                 Frage1 = Frage1 + "Do you want to overwrite this card with new data?"
                 Sicher = MessageBox.Show(Frage1, "This card was already in use", MessageBoxButtons.YesNo)
             Else
                 Frage1 = "Diese Karte wurde bereits für folgende Firma, Bediener geschrieben:" + System.Environment.NewLine
-                Frage1 = Frage1 + Suche + System.Environment.NewLine
+                Frage1 = Frage1 + FirmaBediener + System.Environment.NewLine
                 Frage1 = Frage1 + "Möchen sie diese Karte mit den neuen Daten überschreiben?"
                 Sicher = MessageBox.Show(Frage1, "Soll diese Karte überschrieben werden?", MessageBoxButtons.YesNo)
             End If
