@@ -295,8 +295,8 @@ Partial Public Class RALNONO_Writer
         Dim Param() As String = Environment.GetCommandLineArgs()
         Dim Anzahl As Integer = Param.Length
         If (Anzahl > 1) Then
-            Dim Komando As String = Param(1)
-            If (Komando = "W") Then
+            Dim Kommando As String = Param(1)
+            If (Kommando = "W") Then
                 WartungToolStripMenuItem.Visible = True
             Else
                 WartungToolStripMenuItem.Visible = False
@@ -305,7 +305,6 @@ Partial Public Class RALNONO_Writer
             WartungToolStripMenuItem.Visible = False
         End If
         Dim Dateiname As String
-        Dim Inhalt As String
         Me.Refresh()
         RichTextBox1.Clear()
         ' __________________  Die Lizenzbasis aufbauen _______________
@@ -341,7 +340,6 @@ Partial Public Class RALNONO_Writer
             End If
         End If
         '_____ Auflösung erkennen __________________________
-        Dim B As Integer = Screen.PrimaryScreen.Bounds.Width
         Dim H As Integer = Screen.PrimaryScreen.Bounds.Height
         If (H < 1080) Then
             Fertig.Top = 439
@@ -399,13 +397,11 @@ Partial Public Class RALNONO_Writer
 
         Try
             Dim searcher As New Management.ManagementObjectSearcher("root\CIMV2", "SELECT * FROM Win32_PnPEntity")
-            Dim queryCollection As Management.ManagementObjectCollection
             Dim m As Management.ManagementObject
             Dim gefunden As Boolean
             Dim CaptionText As String
             Dim ISusb As String
             Dim Port() As String
-            Dim ComPort As String
             Beschreibung.Items.Clear()
             cmbPort.Items.Clear()
             Dim Versuch As Long = 0
@@ -515,9 +511,6 @@ Partial Public Class RALNONO_Writer
 
     Private Sub cmbPort_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPort.SelectedIndexChanged
 
-        Dim IndexNummer As Integer
-        Dim IndexTxt As String = cmbPort.SelectedIndex
-        IndexNummer = CInt(IndexTxt)
         Dim ComPort As String = cmbPort.SelectedItem
         Dim ErzeugeDatei As System.IO.StreamWriter
         Dim BenutzeCOMPort As DialogResult
@@ -579,7 +572,7 @@ Partial Public Class RALNONO_Writer
                 SerialPort1.PortName = Com_Port
                 ' The writer link runs at 115200 baud with 8 data bits, no parity and one stop
                 ' bit. Both ends must match.
-                SerialPort1.BaudRate = "115200" ' Baudrate = 115 KBit !!!
+                SerialPort1.BaudRate = 115200 ' Baudrate = 115 KBit !!!
                 SerialPort1.Parity = IO.Ports.Parity.None
                 SerialPort1.StopBits = IO.Ports.StopBits.One
                 SerialPort1.DataBits = 8
