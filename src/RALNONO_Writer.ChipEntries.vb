@@ -35,7 +35,7 @@ Partial Public Class RALNONO_Writer
         If SerialPort1.IsOpen Then SerialPort1.Close()
 
         ' Overwritten by UntersucheComPorts below. Only the value 10 lets the routine go on.
-        Dim ResultOfCheckPoint50 As Integer = -10     ' initialize the checkpoint
+        Dim PortErgebnis As Integer = -10
         If Sprache.Text = "E" Then
             TitelEnglish.Text = "Write Chip         "
             If Lesen Then TitelEnglish.Text = "Read Chip         "
@@ -177,9 +177,9 @@ Partial Public Class RALNONO_Writer
         Funktion.Text = "0"
         Refresh()
 
-        Dim allpath As String
-        Dim allines() As String
-        Dim oneline, FirmaNam As String
+        Dim Dateipfad As String
+        Dim Zeilen() As String
+        Dim Zeile As String
 
         '#### COM Port aus Datei einlesen
         USB_ComPort.Text = "Keine USB-Kommunikation definiert."
@@ -187,14 +187,14 @@ Partial Public Class RALNONO_Writer
             USB_ComPort.Text = "There is no USB communication port configured."
         End If
         Try
-            allpath = "C:\RENVATOR\bin\COM_Port.txt"
+            Dateipfad = "C:\RENVATOR\bin\COM_Port.txt"
             ' When the file is missing, only a message is shown and the routine continues.
             ' USB_ComPort keeps the "not configured" text.
-            If File.Exists(allpath) Then
-                allines = File.ReadAllLines(allpath)
+            If File.Exists(Dateipfad) Then
+                Zeilen = File.ReadAllLines(Dateipfad)
                 ' Only the first line of COM_Port.txt is used. An empty file makes the index
                 ' throw, which is reported as "ERROR 01".
-                USB_ComPort.Text = allines(0)
+                USB_ComPort.Text = Zeilen(0)
             Else
                 If Sprache.Text = "E" Then
                     MessageBox.Show("There is no USB communication port configured." & vbNewLine & vbNewLine & "Please configurae a COM port via   Help / Configure USB communication port", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -208,17 +208,16 @@ Partial Public Class RALNONO_Writer
 
         '#### Firmenliste laden
         Try
-            allpath = "C:\RENVATOR\bin\Firmen.txt"
+            Dateipfad = "C:\RENVATOR\bin\Firmen.txt"
             ' The list is cleared first so that opening this screen again does not add the
             ' companies twice.
             FirmaName.Items.Clear()         ' die Firmenliste kann aufbereitet werden
-            If File.Exists(allpath) Then
-                allines = File.ReadAllLines(allpath)
+            If File.Exists(Dateipfad) Then
+                Zeilen = File.ReadAllLines(Dateipfad)
                 ' Every line becomes an item, blank lines and duplicates included. A missing file
                 ' leaves the list empty without a message.
-                For Each oneline In allines
-                    FirmaNam = oneline
-                    FirmaName.Items.Add(FirmaNam)
+                For Each Zeile In Zeilen
+                    FirmaName.Items.Add(Zeile)
                 Next
                 ' Sorting is switched on after the items are added, so the file order is not kept.
                 FirmaName.Sorted = True
@@ -230,11 +229,11 @@ Partial Public Class RALNONO_Writer
 
         '#######################################################################################
         '#### Liste der COM Ports ausgeben
-        ResultOfCheckPoint50 = UntersucheComPorts(1)
+        PortErgebnis = UntersucheComPorts(1)
 
         ' Any result other than 10 stops here. The port stays closed, no command is sent and
         ' Timer1 is not started.
-        If ResultOfCheckPoint50 <> 10 Then
+        If PortErgebnis <> 10 Then
             '### COM-Port falsch, Programm abbrechen
             Exit Sub
         End If

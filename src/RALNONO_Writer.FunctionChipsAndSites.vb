@@ -43,7 +43,7 @@ Partial Public Class RALNONO_Writer
         If SerialPort1.IsOpen = True Then
             SerialPort1.Close()
         End If
-        Dim iret As Integer = -10
+        Dim PortErgebnis As Integer = -10
 
         If Sprache.Text = "E" Then
             TitelEnglish.Text = "Write Card         "
@@ -138,12 +138,12 @@ Partial Public Class RALNONO_Writer
             USB_ComPort.Text = "No USB communication port defined."
         End If
         Try
-            Dim file1 As String = "C:\RENVATOR\bin\COM_Port.txt"
-            If (File.Exists(file1)) Then
+            Dim Dateipfad As String = "C:\RENVATOR\bin\COM_Port.txt"
+            If (File.Exists(Dateipfad)) Then
                 ' Only the first line of the file is used as the port name. An empty file makes
-                ' receivedText(0) throw, and that error ends up in the ERROR 08 message below.
-                Dim receivedText() As String = System.IO.File.ReadAllLines(file1) ' normaler
-                USB_ComPort.Text = receivedText(0) ' normaler
+                ' Zeilen(0) throw, and that error ends up in the ERROR 08 message below.
+                Dim Zeilen() As String = System.IO.File.ReadAllLines(Dateipfad)
+                USB_ComPort.Text = Zeilen(0)
             Else
                 If Sprache.Text = "E" Then
                     MessageBox.Show("There is no USB communication port configured." & vbCrLf & vbCrLf & _
@@ -162,10 +162,10 @@ Partial Public Class RALNONO_Writer
         End Try
 
         '                                                            Den COM-Port öffnen
-        iret = UntersucheComPorts(1)
+        PortErgebnis = UntersucheComPorts(1)
         ' Only a return value of 10 goes on to send the command. Any other value leaves the
         ' handler, and einsAbbruch2 stays visible because the last step is skipped.
-        If iret = 10 Then
+        If PortErgebnis = 10 Then
             einsOK.Visible = True
             Call OeffneComPort(USB_ComPort.Text)
             VonESP32gesendet.Text = ""
@@ -204,7 +204,7 @@ Partial Public Class RALNONO_Writer
         If SerialPort1.IsOpen = True Then
             SerialPort1.Close()
         End If
-        Dim iret As Integer = -10
+        Dim PortErgebnis As Integer = -10
 
         If Sprache.Text = "E" Then
             TitelEnglish.Text = "Write Card         "
@@ -293,10 +293,10 @@ Partial Public Class RALNONO_Writer
             USB_ComPort.Text = "No USB communication port defined."
         End If
         Try
-            Dim file1 As String = "C:\RENVATOR\bin\COM_Port.txt"
-            If (File.Exists(file1)) Then
-                Dim receivedText() As String = System.IO.File.ReadAllLines(file1) ' normaler
-                USB_ComPort.Text = receivedText(0) ' normaler
+            Dim Dateipfad As String = "C:\RENVATOR\bin\COM_Port.txt"
+            If (File.Exists(Dateipfad)) Then
+                Dim Zeilen() As String = System.IO.File.ReadAllLines(Dateipfad)
+                USB_ComPort.Text = Zeilen(0)
             Else
                 If Sprache.Text = "E" Then
                     MessageBox.Show("There is no USB communication port configured." & vbCrLf & vbCrLf & _
@@ -315,8 +315,8 @@ Partial Public Class RALNONO_Writer
         End Try
 
         '                                                            Den COM-Port öffnen
-        iret = UntersucheComPorts(1)
-        If iret = 10 Then
+        PortErgebnis = UntersucheComPorts(1)
+        If PortErgebnis = 10 Then
             einsOK.Visible = True
             Call OeffneComPort(USB_ComPort.Text)
             VonESP32gesendet.Text = ""
