@@ -19,57 +19,53 @@ Partial Public Class RALNONO_Writer
     ''' not arrived yet keeps ticking every 100 ms.
     ''' </summary>
     Private Sub Timer2_Tick(sender As Object, e As EventArgs) Handles Timer2.Tick
-        Dim LZeit As String = ""
+        Dim Wochentag As String = ""
         Dim Datum As DateTime
         Dim TagEnde As String
         Dim MonatEnde As String
         Dim StdEnde As String
         Dim MinEnde As String
-        Dim JahrMiet As String
-        Dim v_Wochen_Monat As Integer
+        Dim JahrEnde As String
+        Dim MonatZahl As Integer
         Dim SchreibDat As String
-        Dim UID_Pruefung As DateTime
         Dim LaengeLoS As Integer
         Dim LaengeKurz As Integer
 
         ' Sends the valid-until block once the reader confirms the mode.
         If uP_Antworten.Text.Contains("ModusOK") = True Then
-            UID_Pruefung = DateTime.Now
             ' Weekdays are numbered from Monday = 0 to Sunday = 6, not by the DayOfWeek values,
             ' where Sunday is 0. The same mapping is repeated below and has to stay identical in
             ' all three places.
-            Select Case UID_Pruefung.DayOfWeek
+            Select Case DateTime.Now.DayOfWeek
                 Case DayOfWeek.Monday
-                    LZeit = "0"
+                    Wochentag = "0"
                 Case DayOfWeek.Tuesday
-                    LZeit = "1"
+                    Wochentag = "1"
                 Case DayOfWeek.Wednesday
-                    LZeit = "2"
+                    Wochentag = "2"
                 Case DayOfWeek.Thursday
-                    LZeit = "3"
+                    Wochentag = "3"
                 Case DayOfWeek.Friday
-                    LZeit = "4"
+                    Wochentag = "4"
                 Case DayOfWeek.Saturday
-                    LZeit = "5"
+                    Wochentag = "5"
                 Case DayOfWeek.Sunday
-                    LZeit = "6"
+                    Wochentag = "6"
             End Select
 
-            Dim UID_Tag As String
-            UID_Tag = LZeit
             ' In long-term mode the weekday field is today's weekday, not the weekday of the end
             ' date. The end time is always 23:00.
             If Modus.Text = "Langzeit" Or Modus.Text = "Long term" Then
                 MonatEnde = GueltigMonat.Text.Trim()
                 ' CInt throws if the month text is not a number, so this step stops before
                 ' anything is sent.
-                v_Wochen_Monat = CInt(GueltigMonat.Text.Trim())
+                MonatZahl = CInt(GueltigMonat.Text.Trim())
                 TagEnde = LetzterTagImMonat.Text
                 StdEnde = "23"
                 MinEnde = "00"
                 ' With a four-digit year the string has at least 18 characters, so the padding
                 ' loop below adds nothing.
-                SchreibDat = GueltigJahr.Text.Trim() & "," & MonatEnde & "," & TagEnde & "," & UID_Tag & "," & StdEnde & "," & MinEnde & ",0"
+                SchreibDat = GueltigJahr.Text.Trim() & "," & MonatEnde & "," & TagEnde & "," & Wochentag & "," & StdEnde & "," & MinEnde & ",0"
                 ' The loop appends one underscore per value from the current length to 16. A
                 ' string of n ≤ 16 characters is padded to 17, and a longer one is left unchanged.
                 For LaengeLoS = SchreibDat.Length To 16
@@ -82,31 +78,31 @@ Partial Public Class RALNONO_Writer
             ' In short-term mode the weekday field is the weekday of the end date.
             If Modus.Text = "Kurzzeit" Or Modus.Text = "Short term" Then
                 MonatEnde = Bis_Monat.Text.Trim()
-                v_Wochen_Monat = CInt(Bis_Monat.Text.Trim())
+                MonatZahl = CInt(Bis_Monat.Text.Trim())
                 TagEnde = Bis_Tag.Text.Trim()
                 StdEnde = Bis_Std.Text.Trim()
                 MinEnde = Bis_Min.Text
-                JahrMiet = Bis_Jahr.Text.Trim()
+                JahrEnde = Bis_Jahr.Text.Trim()
                 ' The strings are converted to integers implicitly. An invalid date throws
                 ' ArgumentOutOfRangeException before anything is sent.
-                Datum = New DateTime(JahrMiet, MonatEnde, TagEnde)
+                Datum = New DateTime(JahrEnde, MonatEnde, TagEnde)
                 Select Case Datum.DayOfWeek
                     Case DayOfWeek.Monday
-                        UID_Tag = "0"
+                        Wochentag = "0"
                     Case DayOfWeek.Tuesday
-                        UID_Tag = "1"
+                        Wochentag = "1"
                     Case DayOfWeek.Wednesday
-                        UID_Tag = "2"
+                        Wochentag = "2"
                     Case DayOfWeek.Thursday
-                        UID_Tag = "3"
+                        Wochentag = "3"
                     Case DayOfWeek.Friday
-                        UID_Tag = "4"
+                        Wochentag = "4"
                     Case DayOfWeek.Saturday
-                        UID_Tag = "5"
+                        Wochentag = "5"
                     Case DayOfWeek.Sunday
-                        UID_Tag = "6"
+                        Wochentag = "6"
                 End Select
-                SchreibDat = JahrMiet & "," & MonatEnde & "," & TagEnde & "," & UID_Tag & "," & StdEnde & "," & MinEnde & ",0"
+                SchreibDat = JahrEnde & "," & MonatEnde & "," & TagEnde & "," & Wochentag & "," & StdEnde & "," & MinEnde & ",0"
                 For LaengeKurz = SchreibDat.Length To 16
                     SchreibDat = SchreibDat & "_"
                 Next
@@ -466,48 +462,48 @@ Partial Public Class RALNONO_Writer
         End If
     End Sub
     Private Sub Timer19_Tick(sender As Object, e As EventArgs) Handles Timer19.Tick
-        Dim LZeit As String = ""
+        Dim Wochentag As String = ""
         Dim Datum As DateTime
-        Dim TagEnde As String
+        Dim TagAb As String
         Dim MonatAb As String
         Dim StdAb As String
         Dim MinAb As String
-        Dim JahrMiet As String
-        Dim v_Wochen_Monat As Integer
+        Dim JahrAb As String
+        Dim MonatZahl As Integer
         Dim SchreibDat As String
         Dim LaengeLoS As Integer
         If uP_Antworten.Text.Contains("Nummer4OK") = True Then
-            TagEnde = "30"
+            TagAb = "30"
             SchreibDat = ""
             ' Long-term cards carry no valid-from date. The empty string is padded to 17
             ' underscores (loop from 0 to 16).
             If Modus.Text = "Langzeit" Or Modus.Text = "Long term" Then
             Else
                 MonatAb = Ab_Monat.Text.Trim()
-                v_Wochen_Monat = CInt(Ab_Monat.Text.Trim())
-                TagEnde = AB_Tag.Text.Trim()
+                MonatZahl = CInt(Ab_Monat.Text.Trim())
+                TagAb = AB_Tag.Text.Trim()
                 StdAb = AB_Std.Text.Trim()
                 MinAb = Ab_Min.Text
-                JahrMiet = Ab_Jahr.Text.Trim()
+                JahrAb = Ab_Jahr.Text.Trim()
                 ' Invalid from-dates throw here, just as the end date does in Timer2.
-                Datum = New DateTime(JahrMiet, MonatAb, TagEnde)
+                Datum = New DateTime(JahrAb, MonatAb, TagAb)
                 Select Case Datum.DayOfWeek
                     Case DayOfWeek.Monday
-                        LZeit = "0"
+                        Wochentag = "0"
                     Case DayOfWeek.Tuesday
-                        LZeit = "1"
+                        Wochentag = "1"
                     Case DayOfWeek.Wednesday
-                        LZeit = "2"
+                        Wochentag = "2"
                     Case DayOfWeek.Thursday
-                        LZeit = "3"
+                        Wochentag = "3"
                     Case DayOfWeek.Friday
-                        LZeit = "4"
+                        Wochentag = "4"
                     Case DayOfWeek.Saturday
-                        LZeit = "5"
+                        Wochentag = "5"
                     Case DayOfWeek.Sunday
-                        LZeit = "6"
+                        Wochentag = "6"
                 End Select
-                SchreibDat = JahrMiet & "," & MonatAb & "," & TagEnde & "," & LZeit & "," & StdAb & "," & MinAb & ",0"
+                SchreibDat = JahrAb & "," & MonatAb & "," & TagAb & "," & Wochentag & "," & StdAb & "," & MinAb & ",0"
             End If
 
             For LaengeLoS = SchreibDat.Length To 16
@@ -542,7 +538,7 @@ Partial Public Class RALNONO_Writer
     Private Sub Timer12_Tick(sender As Object, e As EventArgs) Handles Timer12.Tick
         ' A write ends with the writer's Fertig or FehlerAnPC. A read has no such answer.
         If uP_Antworten.Text.Contains("Fertig") = True Or uP_Antworten.Text.Contains("FehlerAnPC") = True Or KarteSchreiben.Text = "Karte Lesen" Or KarteSchreiben.Text = "Read chip" Then
-            Dim vUp2 As String
+            Dim FirmenDatei As String
             BusyW.Visible = False
 
             uP_Antworten.Text = "Alles geschrieben"
@@ -553,16 +549,16 @@ Partial Public Class RALNONO_Writer
             ' The company list is rewritten only after a normal write and only if it has entries.
             ' An empty list leaves the existing file untouched.
             If VerlorenBox.Visible = False Then
-                vUp2 = "C:\RENVATOR\bin\Firmen.txt"
+                FirmenDatei = "C:\RENVATOR\bin\Firmen.txt"
                 If Me.FirmaName.Items.Count > 0 Then
-                    If Exists(vUp2) Then
+                    If Exists(FirmenDatei) Then
                         ' The file is deleted first because AppendAllText would otherwise add to
                         ' the old contents. Each item goes on its own CRLF-terminated line.
-                        System.IO.File.Delete(vUp2)
+                        System.IO.File.Delete(FirmenDatei)
                     End If
                     For Each _item As Object In Me.FirmaName.Items
-                        AppendAllText(vUp2, CStr(_item))
-                        AppendAllText(vUp2, vbCrLf)
+                        AppendAllText(FirmenDatei, CStr(_item))
+                        AppendAllText(FirmenDatei, vbCrLf)
                     Next
 
                 End If
@@ -680,11 +676,8 @@ Partial Public Class RALNONO_Writer
     ''' sends the start command.
     ''' </summary>
     Private Sub WriteJA_Click(sender As Object, e As EventArgs) Handles WriteJA.Click
-        Dim ergebnis As Integer
+        Dim PortErgebnis As Integer
         Dim i As Integer
-        Dim f_LoeschBar As Integer
-
-        f_LoeschBar = -10
 
         Label44.Visible = False
         Label25.Visible = False
@@ -777,9 +770,9 @@ Partial Public Class RALNONO_Writer
 
         ' Any result other than 10 leaves the controls hidden and neither opens the port nor
         ' starts Timer1.
-        ergebnis = UntersucheComPorts(1)
+        PortErgebnis = UntersucheComPorts(1)
 
-        If ergebnis = 10 Then
+        If PortErgebnis = 10 Then
             einsOK.Visible = True
             OeffneComPort(USB_ComPort.Text)
             If KarteSchreiben.Text = "Karte Lesen" Or KarteSchreiben.Text = "Read chip" Then
