@@ -271,7 +271,7 @@ Partial Public Class RALNONO_Writer
         Dim TeileSL() As String
         Dim TeileZeile() As String
         Dim Zeile0 As String
-        Dim Mieter, MieterAus, Baustelle, temp1, temp2 As String
+        Dim Mieter, MieterAus, Baustelle As String
 
         ' RichTextBox1 needs a first line with at least four "|" fields and a dot in the fourth,
         ' otherwise the indexing throws.
@@ -282,9 +282,7 @@ Partial Public Class RALNONO_Writer
         Mieter = TeileZeile(2)
         ' The stored "year.month" is swapped for display, so "2021.10" is shown as "10.2021".
         TeileSL = MieterAus.Split(".")
-        temp1 = TeileSL(0)
-        temp2 = TeileSL(1)
-        MieterAus = temp2 + "." + temp1
+        MieterAus = TeileSL(1) + "." + TeileSL(0)
 
         MessageBox.Show("Mieter: " + Mieter + vbCrLf + "Miet-Ende bis Ende des Monats: " + MieterAus + vbCrLf + "Baustelle: " + Baustelle, "Mieterdaten", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
@@ -299,25 +297,25 @@ Partial Public Class RALNONO_Writer
         Label9.Visible = True
         FabrikationsNr.Visible = True
 
-        Dim FehlerBaustelle As String
-        Dim CountItem As Integer
-        Dim ItemsCount As Double
+        Dim BaustelleText As String
+        Dim UID_Index As Integer
+        Dim SekundenBisEnde As Double
         Dim NoSelectAufzug, NoSelectBaustelle As Boolean
         Dim Zeitpunkt As Date
         NoSelectAufzug = True
         NoSelectBaustelle = False
 
-        FehlerBaustelle = Baustellen.Text
-        Dim CountBaustLong As Integer
+        BaustelleText = Baustellen.Text
+        Dim BaustellenIndex As Integer
         ' FindStringExact returns -1 when the typed text matches no list entry, so only sites from
         ' the list get past this point.
-        CountBaustLong = Baustellen.FindStringExact(FehlerBaustelle)
-        If CountBaustLong < 0 Then
+        BaustellenIndex = Baustellen.FindStringExact(BaustelleText)
+        If BaustellenIndex < 0 Then
             Fehler.Text = "FEHLER"
-            Fehlertext.Text = "FEHLER" + vbCrLf + "Baustelle: " + FehlerBaustelle + vbCrLf + "ist unbekannt." + vbCrLf + "Bitte aus der Liste selektieren." + vbCrLf + "NICHT manuell eintragen."
+            Fehlertext.Text = "FEHLER" + vbCrLf + "Baustelle: " + BaustelleText + vbCrLf + "ist unbekannt." + vbCrLf + "Bitte aus der Liste selektieren." + vbCrLf + "NICHT manuell eintragen."
             If Sprache.Text = "E" Then
                 Fehler.Text = "ERROR"
-                Fehlertext.Text = "ERROR" + vbCrLf + "Building site: " + FehlerBaustelle + vbCrLf + "is unknown." + vbCrLf + "Please SELECT one from the list." + vbCrLf + "Do NOT type a manual entry."
+                Fehlertext.Text = "ERROR" + vbCrLf + "Building site: " + BaustelleText + vbCrLf + "is unknown." + vbCrLf + "Please SELECT one from the list." + vbCrLf + "Do NOT type a manual entry."
             End If
             Fehler.Left = 510
             Fehler.Top = 380
@@ -335,27 +333,27 @@ Partial Public Class RALNONO_Writer
 
         ' UID_Liste and FahrerListe are parallel, so the index found for the chip UID selects its
         ' company and user entry.
-        CountItem = UID_Liste.FindStringExact(U_Id.Text.Trim)   '  Prüfung ob diese KARTE bereits beschrieben wurde
-        Dim Key, Mieter, MieterAus, Baustelle, Meldung As String
-        Dim Citem As String
+        UID_Index = UID_Liste.FindStringExact(U_Id.Text.Trim)   '  Prüfung ob diese KARTE bereits beschrieben wurde
+        Dim Frage, Mieter, MieterAus, Baustelle, Meldung As String
+        Dim FirmaBediener As String
         Dim TeileSL As String()
         Dim TeileZeile As String()
         Dim Zeile0 As String
 
-        If CountItem >= 0 Then
-            Citem = FahrerListe.Items(CountItem)
+        If UID_Index >= 0 Then
+            FirmaBediener = FahrerListe.Items(UID_Index)
             If Sprache.Text = "E" Then
-                Key = "This card was already in use for Company, User:" + vbCrLf
-                Key = Key + Citem + vbCrLf + "Do you want to overwrite this card with new data?"
+                Frage = "This card was already in use for Company, User:" + vbCrLf
+                Frage = Frage + FirmaBediener + vbCrLf + "Do you want to overwrite this card with new data?"
                 ' Yes carries on with the remaining checks. Only No stops here.
-                Select Case (MessageBox.Show(Key, "This card was already in use", MessageBoxButtons.YesNo))
+                Select Case (MessageBox.Show(Frage, "This card was already in use", MessageBoxButtons.YesNo))
                     Case DialogResult.Yes
                     Case DialogResult.No
                         Exit Sub
                 End Select
             Else
                 Meldung = "Diese Karte wurde bereits für folgende Firma, Bediener geschrieben:"
-                Mieter = Citem
+                Mieter = FirmaBediener
                 MieterAus = "Möchen sie diese Karte mit den neuen Daten überschreiben?"
                 Select Case (MessageBox.Show(Meldung + vbCrLf + Mieter + vbCrLf + MieterAus, "Soll diese Karte überschrieben werden?", MessageBoxButtons.YesNo))
                     Case DialogResult.Yes
@@ -435,8 +433,8 @@ Partial Public Class RALNONO_Writer
         Zeitpunkt = Me.DateTimePickerLang.Value   '  Überprüfung ob Monat-Jahr in Vergangenheit liegt
         ' This is negative when the picker value lies before now. The picker's time of day counts,
         ' so a value earlier today fails too.
-        ItemsCount = ((Zeitpunkt - Now).TotalSeconds)
-        If ItemsCount < 0 Then
+        SekundenBisEnde = ((Zeitpunkt - Now).TotalSeconds)
+        If SekundenBisEnde < 0 Then
             Fehler.Text = "FEHLER"
             Fehlertext.Text = "FEHLER" + vbCrLf + "Die Ende-Zeit liegt NICHT in der Zukunft" + vbCrLf + "Bitte korrigieren sie die Eingaben."
             If Sprache.Text = "E" Then
