@@ -88,8 +88,8 @@ Partial Public Class RALNONO_Writer
 
 
         Dim pfad As String
-        Dim anz As Integer
-        Dim zeilen() As String
+        Dim PortErgebnis As Integer
+        Dim Zeilen() As String
 
         'Maske zurücksetzen
         VerlorenBox.Visible = False
@@ -107,7 +107,7 @@ Partial Public Class RALNONO_Writer
         ' The port is closed first so OeffneComPort below starts from a closed SerialPort, because
         ' SerialPort.Open throws on a port that is already open.
         If SerialPort1.IsOpen Then SerialPort1.Close()
-        anz = (-10)
+        PortErgebnis = -10
 
         If Sprache.Text = "E" Then
             TitelEnglish.Text = "Write Card         "
@@ -203,11 +203,11 @@ Partial Public Class RALNONO_Writer
         Try
             pfad = "C:\RENVATOR\bin\COM_Port.txt"
             If System.IO.File.Exists(pfad) Then
-                zeilen = File.ReadAllLines(pfad)
+                Zeilen = File.ReadAllLines(pfad)
                 ' Only the first line of the file is used as the port name. An empty file makes
-                ' zeilen(0) throw, which lands in the Catch as "ERROR 08" and keeps the "no port"
+                ' Zeilen(0) throw, which lands in the Catch as "ERROR 08" and keeps the "no port"
                 ' text. A missing file shows the message but still continues to the port check.
-                USB_ComPort.Text = zeilen(0)
+                USB_ComPort.Text = Zeilen(0)
             Else
                 If Sprache.Text = "E" Then
 
@@ -231,10 +231,10 @@ Partial Public Class RALNONO_Writer
             MessageBox.Show(ex.Message, "ERROR 08", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ' Only a return value of 10 opens the port and sends the command; any other value leaves
-        ' the sub at once, with the port still closed. anz starts at -10 so it cannot be 10 before
-        ' this call.
-        anz = UntersucheComPorts(1)
-        If anz = (10) Then
+        ' the sub at once, with the port still closed. PortErgebnis starts at -10 so it cannot be
+        ' 10 before this call.
+        PortErgebnis = UntersucheComPorts(1)
+        If PortErgebnis = 10 Then
             einsOK.Visible = True
             OeffneComPort(USB_ComPort.Text)
             VonESP32gesendet.Text = ""
@@ -261,8 +261,8 @@ Partial Public Class RALNONO_Writer
     ''' the columns.
     ''' </summary>
     Private Sub Fill_AlleFahrer()
-        Dim I As Integer, A As Integer
-        Dim F As ListViewItem
+        Dim I As Integer
+        Dim Eintrag As ListViewItem
 
         With AlleFahrer
             .Width = 720
@@ -277,21 +277,21 @@ Partial Public Class RALNONO_Writer
             .Items.Clear()
         End With
 
-        Dim st() As String
-        Dim zz As String
-        Dim sp() As String
+        Dim Zeilen() As String
+        Dim Zeile As String
+        Dim Felder() As String
 
         ' Originalliste in zeilenarray einlesen
-        st = System.IO.File.ReadAllLines("C:\RENVATOR\UID-Karten\UID.csv")
+        Zeilen = System.IO.File.ReadAllLines("C:\RENVATOR\UID-Karten\UID.csv")
 
-        For Each zz In st
-            sp = zz.Split(",")
+        For Each Zeile In Zeilen
+            Felder = Zeile.Split(",")
             ' The first column joins company and driver with "  :  ". For example,
             ' "CompanyX,DriverY,UID1,V" shows "CompanyX  :  DriverY", "UID1", "V". The selection
             ' handler splits this text on ":" again.
-            F = AlleFahrer.Items.Add(sp(0) + "  :  " + sp(1))
-            F.SubItems.Add(sp(2))
-            F.SubItems.Add(sp(3))
+            Eintrag = AlleFahrer.Items.Add(Felder(0) + "  :  " + Felder(1))
+            Eintrag.SubItems.Add(Felder(2))
+            Eintrag.SubItems.Add(Felder(3))
         Next
 
 
@@ -303,7 +303,6 @@ Partial Public Class RALNONO_Writer
             If Arg.Text.StartsWith("V") Then AlleFahrer.Items(I).BackColor = Color.Yellow
         Next
 
-        A = 0
         AlleFahrer.Sort()
         AlleFahrer.Columns(0).ListView.Sort()
         With AlleFahrer
@@ -323,7 +322,6 @@ Partial Public Class RALNONO_Writer
     ''' </summary>
     Private Sub AlleFahrer_ColumnClick(sender As Object, e As ColumnClickEventArgs) Handles AlleFahrer.ColumnClick
 
-        Dim A As Integer = e.Column
         AlleFahrer.Sort()
         AlleFahrer.Columns(e.Column).ListView.Sort()
 
@@ -341,16 +339,16 @@ Partial Public Class RALNONO_Writer
 
     End Sub
     Private Sub AlleFahrer_SelectedIndexChanged(sender As Object, e As EventArgs) Handles AlleFahrer.SelectedIndexChanged
-        Dim A As String
-        Dim zz() As String
+        Dim FirmaFahrer As String
+        Dim Teile() As String
         Try
             With AlleFahrer
                 ' The first column has the form "company  :  driver", so Trim drops the padding
                 ' spaces. If a name itself contains ":", the driver part is cut at that colon.
-                A = .Items(.FocusedItem.Index).SubItems(0).Text
-                zz = A.Split(":")
-                Firma.Text = zz(0).Trim
-                Fahrer.Text = zz(1).Trim
+                FirmaFahrer = .Items(.FocusedItem.Index).SubItems(0).Text
+                Teile = FirmaFahrer.Split(":")
+                Firma.Text = Teile(0).Trim
+                Fahrer.Text = Teile(1).Trim
                 UID.Text = .Items(.FocusedItem.Index).SubItems(1).Text
                 KarteBeschreiben.Visible = True
             End With
@@ -473,22 +471,22 @@ Partial Public Class RALNONO_Writer
     ''' </summary>
     Private Sub TimerLeseUID_Tick(sender As Object, e As EventArgs) Handles TimerLeseUID.Tick
         ' Sorgt dafür, dass bei neu Einlesen des uP_Read Textes die RFID-Card als solche erkannt wird.
-        Dim zk As String
-        Dim sp() As String
-        Dim fa() As String
+        Dim Zeile As String
+        Dim Felder() As String
+        Dim Zeilen() As String
 
         UID_Liste.Items.Clear()
         FahrerListe.Items.Clear()
         NeuVerloren.Items.Clear()
-        ' Every line needs at least four comma fields, or sp(1) to sp(3) throw; an empty line also
-        ' throws.
+        ' Every line needs at least four comma fields, or Felder(1) to Felder(3) throw; an empty
+        ' line also throws.
         If System.IO.File.Exists("C:\RENVATOR\UID-Karten\UID.csv") Then
-            fa = System.IO.File.ReadAllLines("C:\RENVATOR\UID-Karten\UID.csv")
-            For Each zk In fa
-                sp = zk.Split(",")
-                FahrerListe.Items.Add(sp(0) + "," + sp(1))
-                UID_Liste.Items.Add(sp(2))
-                NeuVerloren.Items.Add(sp(3))
+            Zeilen = System.IO.File.ReadAllLines("C:\RENVATOR\UID-Karten\UID.csv")
+            For Each Zeile In Zeilen
+                Felder = Zeile.Split(",")
+                FahrerListe.Items.Add(Felder(0) + "," + Felder(1))
+                UID_Liste.Items.Add(Felder(2))
+                NeuVerloren.Items.Add(Felder(3))
             Next
         Else
             ' If the file is missing, an empty UID.csv is created, along with its folder, and the
