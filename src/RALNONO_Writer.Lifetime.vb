@@ -25,7 +25,7 @@ Partial Public Class RALNONO_Writer
     ''' <summary>
     ''' Carriage return plus line feed.
     ''' </summary>
-    Dim EndOfCommand As String = vbCrLf.ToString
+    Dim EndOfCommand As String = vbCrLf
 
     Public Sub New()
         InitializeComponent()
