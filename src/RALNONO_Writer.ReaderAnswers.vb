@@ -324,9 +324,9 @@ Partial Public Class RALNONO_Writer
                             ' example, 12:34:56 becomes 12:34, so the expiry check below
                             ' compares whole minutes.
                             Zeit1 = Date.ParseExact(ChipJahr & "-" & ChipMonat & "-" & ChipTag & " " & ChipStunde & ":" & ChipMinute, "yyyy-MM-dd HH:mm", Nothing)
-                            Dim EndeDatum As String = ChipJahr & "-" & ChipMonat & "-" & ChipTag
-                            DateTimePickerBIS.Value = Date.Parse(EndeDatum)
-                            DateTimePickerLang.Value = Date.Parse(EndeDatum)
+                            Dim EndeDatum As Date = Date.Parse(ChipJahr & "-" & ChipMonat & "-" & ChipTag)
+                            DateTimePickerBIS.Value = EndeDatum
+                            DateTimePickerLang.Value = EndeDatum
                             Bis_Monat.Text = ChipMonat
                             Bis_Jahr.Text = ChipJahr
                             Bis_Tag.Text = ChipTag
